@@ -1,0 +1,267 @@
+Namespace Cylaza.Mediware.CAS.Domain
+
+    Public Class IpDischargeBillBLL
+
+        Public Function Bl_BillCancel(ByVal dmcslno As String, ByVal usercode As String, ByVal reason As String, ByVal dacode As String, ByVal ptno As String, ByVal ipno As String, ByVal dmno As String, ByVal netamount As String, ByVal cucode As String, ByVal cacr As String) As String
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function CheckBackdaysEditing(ByVal dmcslno As String) As String
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function CheckCreditnotetatus(ByVal dmcslno As String) As String
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function CheckDischargeBilled(ByVal ptno As String, ByVal ipno As String) As Integer
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function CheckDuplicateBill(ByVal ptno As String, ByVal ipno As String) As Integer
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function CheckDuplicateIpNo(ByVal ptno As String, ByVal mhcode As String) As String
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function CheckPostingOfIP(ByVal dmcslno As String) As String
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function CreditGetReceiptAmount(ByVal dmcslno As String, ByVal mhcode As String) As String
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GET_DMCSLNO(ByVal mhcode As String) As String
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GET_DMNO(ByVal cacr As String, ByVal ptno As String, ByVal mhcode As String) As String
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GET_FINYEAR() As String
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GET_IPADMISDATA(ByVal ipno As String, ByVal mhcode As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GET_IPNO(ByVal ptno As String) As String
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GET_IPPARAMDATA(ByVal mhcode As String) As DataTable
+            Return Query("SELECT * FROM ipparam WHERE mh_code = @p0", mhcode)
+        End Function
+
+        Public Function GET_LABBILLDATA(ByVal ipno As String, ByVal dmcslno As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GET_PASTRYDATA(ByVal ipno As String, ByVal dmcslno As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GET_PATIENTDATA(ByVal ptno As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GET_patsurdetldata(ByVal ipno As String, ByVal dmcslno As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GET_patsurgDATA(ByVal ipno As String, ByVal dmcslno As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GET_PBILLDATA(ByVal ipno As String, ByVal dmcslno As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GET_PHARMACYDATA(ByVal ipno As String, ByVal dmcslno As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GET_ROOMRENTDATA(ByVal ipno As String, ByVal rtcode As String, ByVal rmslno As String, ByVal occupby As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GET_SERVICEDATA(ByVal ipno As String, ByVal dmcslno As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GET_surgeryotherDATA(ByVal ipno As String, ByVal dmcslno As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GET_VISITDATA(ByVal ipno As String, ByVal dmcslno As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetAllocationDetails(ByVal dmcslno As String) As String
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetBillAllocatonDetails(ByVal dmcslno As String, ByVal ipno As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetCategoryWiseDetl(ByVal rmslno As String, ByVal ipno As String, ByVal rtcode As String, ByVal occupby As String, ByVal dmcslno As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetExcludedCategoryStatus(ByVal insslno As String, ByVal catcode As String) As String
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetIpNoFromDischargebill(ByVal dmcslno As String) As String
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetIsHalfDayFromBed(ByVal bdcode As String) As String
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetLabBillRefundDetailBuBillNo(ByVal bmcslno As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetMainSurgeryDetails(ByVal ipno As String, ByVal mhcode As String, ByVal dischargeDate As Date, ByVal dmcslno As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetMasterDetailDifference(ByVal dmcslno As String, ByVal ipno As String, ByVal topInsslno As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetOtherSurgery(ByVal ipno As String, ByVal mhcode As String, ByVal srslno As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetPackageBillingAmountDetails(ByVal ipno As String, ByVal pkcode As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetPatientInsurance(ByVal ipno As String, ByVal mhcode As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetPatientPackageDetails(ByVal ipno As String, ByVal screen As String, ByVal pkcode As String, ByVal status As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetPatientRommRentAmount(ByVal rmslno As String, ByVal occupby As String, ByVal ipno As String, ByVal mhcode As String) As String
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetPatientRommRentDays(ByVal rmslno As String, ByVal occupby As String, ByVal ipno As String, ByVal mhcode As String) As String
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetPatientRommRentDetails(ByVal rmslno As String, ByVal query As String, ByVal ipno As String, ByVal mhcode As String, ByVal queryDate As Date, ByVal rtcode As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetPatientScheme(ByVal ipno As String, ByVal mhcode As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetProcedureInsurance(ByVal ipno As String, ByVal ptno As String, ByVal mhcode As String, ByVal sccode As String, ByVal insslno As String, ByVal rccode As String, ByVal screen As String) As Boolean
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetProcedureScheme(ByVal ipno As String, ByVal ptno As String, ByVal mhcode As String, ByVal sccode As String, ByVal insslno As String, ByVal rccode As String) As String
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetReceiptAmount(ByVal dmcslno As String, ByVal mhcode As String) As String
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetReceiptdetails(ByVal dmcslno As String, ByVal type As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetRMDiscount(ByVal rmslno As String, ByVal ipno As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetRoomCategoryList(ByVal ipno As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetRoomRentDetailsOnEdit(ByVal dmcslno As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetRoomtypeWiseDetails(ByVal rtcode As String, ByVal rmcode As String, ByVal sccode As String, ByVal type As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetScheme() As DataTable
+            Return Query("SELECT sc_code AS schemecode, scc_name AS schemename FROM scheme ORDER BY scc_name")
+        End Function
+
+        Public Function GetSearchData(ByVal dmcslno As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetSessionDetails() As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetSlabDetails(ByVal amount As Double) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetSubmissionStatus(ByVal dmcslno As String) As String
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetSurgeryProcedureDetails(ByVal ipno As String, ByVal mhcode As String, ByVal srslno As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function InsertBlockDischargeBill(ByVal disbillDto As DischargebillDto, ByVal mode As String) As Boolean
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function ReleaseLock(ByVal disbillDto As DischargebillDto, ByVal mode As String) As Boolean
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function ReloadProcedureInsurance(ByVal ipno As String, ByVal ptno As String, ByVal mhcode As String, ByVal sccode As String, ByVal insslno As String) As Boolean
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function save_disbill(ByVal disbillDto As DischargebillDto, ByVal roomOthers As List(Of RoomRentdetlDto), ByVal roomRent As List(Of RoomRentdetlDto), ByVal allowMultiCredit As String) As String
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function SaveCoveredAllProcedures(ByVal ipno As String) As Boolean
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function SearchData(ByVal condition As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function SelectBlockListForEditing(ByVal key As String, ByVal screen As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function UpdateDischargeBill(ByVal disbillDto As DischargebillDto, ByVal roomRent As List(Of RoomRentdetlDto), ByVal allServices As List(Of RoomRentdetlDto), ByVal reason As String, ByVal dacode As String, ByVal multiCredit As String) As String
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function UpdateRoomRentDetl(ByVal roomRentList As List(Of RoomRentdetlDto), ByVal type As String) As Boolean
+            Throw New NotImplementedException()
+        End Function
+
+    End Class
+
+End Namespace
