@@ -5,6 +5,72 @@ Namespace ASP
 Partial Public Class ip_dischargebilling_aspx
     Inherits Global.IP_DischargeBilling
     
+    <System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Private Function __BuildControl__control54() As Global.System.Web.UI.AsyncPostBackTrigger
+        Dim __ctrl As Global.System.Web.UI.AsyncPostBackTrigger
+        __ctrl = New Global.System.Web.UI.AsyncPostBackTrigger
+        __ctrl.ControlID = "btLabBottomRate"
+        __ctrl.EventName = "Click"
+        Return __ctrl
+    End Function
+    
+    <System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Private Function __BuildControl__control55() As Global.System.Web.UI.AsyncPostBackTrigger
+        Dim __ctrl As Global.System.Web.UI.AsyncPostBackTrigger
+        __ctrl = New Global.System.Web.UI.AsyncPostBackTrigger
+        __ctrl.ControlID = "btLabBill"
+        __ctrl.EventName = "Click"
+        Return __ctrl
+    End Function
+    
+    <System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Private Function __BuildControl__control56() As Global.System.Web.UI.AsyncPostBackTrigger
+        Dim __ctrl As Global.System.Web.UI.AsyncPostBackTrigger
+        __ctrl = New Global.System.Web.UI.AsyncPostBackTrigger
+        __ctrl.ControlID = "srchbtnservr"
+        __ctrl.EventName = "click"
+        Return __ctrl
+    End Function
+    
+    <System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Private Function __BuildControl__control57() As Global.System.Web.UI.AsyncPostBackTrigger
+        Dim __ctrl As Global.System.Web.UI.AsyncPostBackTrigger
+        __ctrl = New Global.System.Web.UI.AsyncPostBackTrigger
+        __ctrl.ControlID = "srchloadbtnserver"
+        __ctrl.EventName = "click"
+        Return __ctrl
+    End Function
+    
+    <System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Private Sub __BuildControl__control53(ByVal __ctrl As Global.System.Web.UI.UpdatePanelTriggerCollection)
+        Dim __ctrl1 As Global.System.Web.UI.AsyncPostBackTrigger
+        __ctrl1 = Me.__BuildControl__control54
+        __ctrl.Add(__ctrl1)
+        Dim __ctrl2 As Global.System.Web.UI.AsyncPostBackTrigger
+        __ctrl2 = Me.__BuildControl__control55
+        __ctrl.Add(__ctrl2)
+        Dim __ctrl3 As Global.System.Web.UI.AsyncPostBackTrigger
+        __ctrl3 = Me.__BuildControl__control56
+        __ctrl.Add(__ctrl3)
+        Dim __ctrl4 As Global.System.Web.UI.AsyncPostBackTrigger
+        __ctrl4 = Me.__BuildControl__control57
+        __ctrl.Add(__ctrl4)
+    End Sub
+    
+    '''<summary>
+    '''__BuildControlUpdatePanel1 builds the control tree for control 'UpdatePanel1'.
+    '''</summary>
+    <System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Private Function __BuildControlUpdatePanel1() As Global.System.Web.UI.UpdatePanel
+        Dim __ctrl As Global.System.Web.UI.UpdatePanel
+        __ctrl = New Global.System.Web.UI.UpdatePanel
+        Me.UpdatePanel1 = __ctrl
+        __ctrl.ContentTemplate = New Global.System.Web.UI.CompiledTemplateBuilder(New Global.System.Web.UI.BuildTemplateMethod(AddressOf Me.__BuildControl__control10))
+        __ctrl.ID = "UpdatePanel1"
+        Me.__BuildControl__control53(__ctrl.Triggers)
+        Return __ctrl
+    End Function
+    
     '''<summary>
     '''__BuildControlform1 builds the control tree for control 'form1'.
     '''</summary>

@@ -10,38 +10,6 @@ Partial Public Class ip_dischargebilling_aspx
     Inherits Global.IP_DischargeBilling
 
     ''' <summary>
-    ''' These fields are set by the builder methods below as each control is created. They stay
-    ''' Nothing until the page's control tree has been built.
-    ''' </summary>
-    Protected WithEvents rptModifiedBills As Repeater
-
-    Protected WithEvents UpdatePanel10 As UpdatePanel
-
-    Protected WithEvents scheme As HtmlTableRow
-
-    Protected WithEvents cmbscheme As HtmlSelect
-
-    Protected WithEvents txtreason As TextBox
-
-    Protected WithEvents txtPackreason As HtmlTextArea
-
-    Protected WithEvents DdlAuthority As DropDownList
-
-    Protected WithEvents trSum As HtmlTableRow
-
-    Protected WithEvents trNIDetail As HtmlTableRow
-
-    Protected WithEvents trDigitalBill As HtmlTableRow
-
-    Protected WithEvents upPrint As UpdatePanel
-
-    Protected WithEvents trTopNIDetail As HtmlTableRow
-
-    Protected WithEvents UpdatePanel6 As UpdatePanel
-
-    Protected WithEvents Div1 As HtmlGenericControl
-
-    ''' <summary>
     ''' Builds one row of the modified-bills repeater, running once per data item. The order of the
     ''' AddParsedSubObject calls is the order the markup renders in. Moving a call moves its hidden
     ''' field or text to another place in the row.

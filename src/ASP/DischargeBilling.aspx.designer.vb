@@ -9,69 +9,6 @@ Namespace ASP
     Partial Public Class ip_dischargebilling_aspx
         Inherits Global.IP_DischargeBilling
 
-        '''<summary>
-        '''hiddecimalcount control.
-        '''</summary>
-        '''<remarks>
-        '''Auto-generated field.
-        '''To modify move field declaration from designer file to code-behind file.
-        '''</remarks>
-        Protected WithEvents hiddecimalcount As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hidAllowMultiCredit As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hidUnsettled As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hidAlladvance As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hidPayroll As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hidStaffCust As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hidStaffCucode As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hdnRoundFigure As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hdnCreidtRoundFigure As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hidTaxwithslab As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hidSplitDisbill As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hdnDigitalBill As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hdnExcelPrint As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents ScriptManager1 As Global.System.Web.UI.ScriptManager
-
-        Protected WithEvents divLoadMessage As Global.System.Web.UI.UpdateProgress
-
-        Protected WithEvents hidCheck As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hidEntryFrom As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hidRccodeChged As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hidNoninsured As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hidCopay As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hidAdvance As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hidSchemediv As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hidmode As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hidInsSlno As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hidPtmode As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hidipno As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hidptcode As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-        Protected WithEvents hidsacode As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
         Private Shared __initialized As Boolean
 
         Private Shared __stringResource As Object
