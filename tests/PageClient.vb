@@ -1,0 +1,70 @@
+' Drives the hosted site as a browser does: keeps the session cookie, signs in through the
+' stand-in, GETs the page and posts its form back with the hidden fields it carries.
+Public Class PageClient
+    Public Shared ReadOnly BaseUrl As String = If(Environment.GetEnvironmentVariable("SITE_URL"), "http://127.0.0.1:8080")
+    Public Const PagePath As String = "/IP/DischargeBilling.aspx"
+    Public ReadOnly Cookies As New CookieContainer
+    Public Status As HttpStatusCode
+    Public Location As String
+
+    ' GET (form Nothing) or POST of url-encoded fields; returns the body, sets Status and Location.
+    Public Function Send(ByVal path As String, Optional ByVal form As IDictionary(Of String, String) = Nothing, Optional ByVal follow As Boolean = True) As String
+        Dim req As HttpWebRequest = CType(WebRequest.Create(BaseUrl & path), HttpWebRequest)
+        req.CookieContainer = Cookies
+        req.AllowAutoRedirect = follow
+        If form IsNot Nothing Then
+            Dim body As String = String.Join("&", form.Select(Function(f) Uri.EscapeDataString(f.Key) & "=" & Uri.EscapeDataString(If(f.Value, ""))))
+            req.Method = "POST"
+            req.ContentType = "application/x-www-form-urlencoded"
+            Using w As New IO.StreamWriter(req.GetRequestStream())
+                w.Write(body)
+            End Using
+        End If
+        Dim resp As HttpWebResponse
+        Try
+            resp = CType(req.GetResponse(), HttpWebResponse)
+        Catch ex As WebException When ex.Response IsNot Nothing
+            resp = CType(ex.Response, HttpWebResponse)
+        End Try
+        Using resp
+            Status = resp.StatusCode
+            Location = resp.Headers("Location")
+            Using r As New IO.StreamReader(resp.GetResponseStream())
+                Return r.ReadToEnd()
+            End Using
+        End Using
+    End Function
+
+    Public Function SignIn(ByVal user As String) As String
+        Return Send("/SignIn.aspx?user=" & Uri.EscapeDataString(user))
+    End Function
+
+    ' Posts the page's form back: its hidden fields, then the given fields over them.
+    Public Function PostBack(ByVal html As String, ByVal fields As IDictionary(Of String, String)) As String
+        Dim form As New Dictionary(Of String, String)
+        For Each m As Match In Regex.Matches(html, "<input[^>]*type=""hidden""[^>]*>", RegexOptions.IgnoreCase)
+            Dim name As Match = Regex.Match(m.Value, "name=""([^""]*)""")
+            If name.Success Then form(name.Groups(1).Value) = WebUtility.HtmlDecode(Attr(m.Value, "value"))
+        Next
+        For Each f In fields
+            form(f.Key) = f.Value
+        Next
+        Return Send(PagePath, form)
+    End Function
+
+    Public Shared Function Attr(ByVal tag As String, ByVal name As String) As String
+        Dim m As Match = Regex.Match(tag, "\s" & name & "=""([^""]*)""", RegexOptions.IgnoreCase)
+        Return If(m.Success, m.Groups(1).Value, Nothing)
+    End Function
+
+    ' The opening tag of the element whose id is given.
+    Public Shared Function Tag(ByVal html As String, ByVal id As String) As String
+        Return Regex.Match(html, "<[a-z]+[^>]*\sid=""" & id & """[^>]*>", RegexOptions.IgnoreCase).Value
+    End Function
+
+    ' The option texts of the select whose id is given.
+    Public Shared Function Options(ByVal html As String, ByVal id As String) As List(Of String)
+        Dim sel As String = Regex.Match(html, "<select[^>]*\sid=""" & id & """[^>]*>.*?</select>", RegexOptions.IgnoreCase Or RegexOptions.Singleline).Value
+        Return Regex.Matches(sel, "<option[^>]*>([^<]*)</option>", RegexOptions.IgnoreCase).Cast(Of Match)().Select(Function(m) WebUtility.HtmlDecode(m.Groups(1).Value).Trim()).ToList()
+    End Function
+End Class
