@@ -1,6 +1,6 @@
 Namespace Cylaza.Mediware.CAS.Domain
 
-    Public Class IpDischargeBillBLL
+    Partial Public Class IpDischargeBillBLL
 
         Public Function Bl_BillCancel(ByVal dmcslno As String, ByVal usercode As String, ByVal reason As String, ByVal dacode As String, ByVal ptno As String, ByVal ipno As String, ByVal dmno As String, ByVal netamount As String, ByVal cucode As String, ByVal cacr As String) As String
             Throw New NotImplementedException()
@@ -58,47 +58,7 @@ Namespace Cylaza.Mediware.CAS.Domain
             Return Query("SELECT * FROM ipparam WHERE mh_code = @p0", mhcode)
         End Function
 
-        Public Function GET_LABBILLDATA(ByVal ipno As String, ByVal dmcslno As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GET_PASTRYDATA(ByVal ipno As String, ByVal dmcslno As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
         Public Function GET_PATIENTDATA(ByVal ptno As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GET_patsurdetldata(ByVal ipno As String, ByVal dmcslno As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GET_patsurgDATA(ByVal ipno As String, ByVal dmcslno As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GET_PBILLDATA(ByVal ipno As String, ByVal dmcslno As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GET_PHARMACYDATA(ByVal ipno As String, ByVal dmcslno As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GET_ROOMRENTDATA(ByVal ipno As String, ByVal rtcode As String, ByVal rmslno As String, ByVal occupby As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GET_SERVICEDATA(ByVal ipno As String, ByVal dmcslno As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GET_surgeryotherDATA(ByVal ipno As String, ByVal dmcslno As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GET_VISITDATA(ByVal ipno As String, ByVal dmcslno As String) As DataTable
             Throw New NotImplementedException()
         End Function
 
@@ -110,19 +70,7 @@ Namespace Cylaza.Mediware.CAS.Domain
             Throw New NotImplementedException()
         End Function
 
-        Public Function GetCategoryWiseDetl(ByVal rmslno As String, ByVal ipno As String, ByVal rtcode As String, ByVal occupby As String, ByVal dmcslno As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GetExcludedCategoryStatus(ByVal insslno As String, ByVal catcode As String) As String
-            Throw New NotImplementedException()
-        End Function
-
         Public Function GetIpNoFromDischargebill(ByVal dmcslno As String) As String
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GetIsHalfDayFromBed(ByVal bdcode As String) As String
             Throw New NotImplementedException()
         End Function
 
@@ -130,15 +78,7 @@ Namespace Cylaza.Mediware.CAS.Domain
             Throw New NotImplementedException()
         End Function
 
-        Public Function GetMainSurgeryDetails(ByVal ipno As String, ByVal mhcode As String, ByVal dischargeDate As Date, ByVal dmcslno As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
         Public Function GetMasterDetailDifference(ByVal dmcslno As String, ByVal ipno As String, ByVal topInsslno As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GetOtherSurgery(ByVal ipno As String, ByVal mhcode As String, ByVal srslno As String) As DataTable
             Throw New NotImplementedException()
         End Function
 
@@ -147,22 +87,6 @@ Namespace Cylaza.Mediware.CAS.Domain
         End Function
 
         Public Function GetPatientInsurance(ByVal ipno As String, ByVal mhcode As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GetPatientPackageDetails(ByVal ipno As String, ByVal screen As String, ByVal pkcode As String, ByVal status As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GetPatientRommRentAmount(ByVal rmslno As String, ByVal occupby As String, ByVal ipno As String, ByVal mhcode As String) As String
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GetPatientRommRentDays(ByVal rmslno As String, ByVal occupby As String, ByVal ipno As String, ByVal mhcode As String) As String
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GetPatientRommRentDetails(ByVal rmslno As String, ByVal query As String, ByVal ipno As String, ByVal mhcode As String, ByVal queryDate As Date, ByVal rtcode As String) As DataTable
             Throw New NotImplementedException()
         End Function
 
@@ -186,18 +110,6 @@ Namespace Cylaza.Mediware.CAS.Domain
             Throw New NotImplementedException()
         End Function
 
-        Public Function GetRMDiscount(ByVal rmslno As String, ByVal ipno As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GetRoomCategoryList(ByVal ipno As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GetRoomRentDetailsOnEdit(ByVal dmcslno As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
         Public Function GetRoomtypeWiseDetails(ByVal rtcode As String, ByVal rmcode As String, ByVal sccode As String, ByVal type As String) As DataTable
             Throw New NotImplementedException()
         End Function
@@ -214,15 +126,7 @@ Namespace Cylaza.Mediware.CAS.Domain
             Throw New NotImplementedException()
         End Function
 
-        Public Function GetSlabDetails(ByVal amount As Double) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
         Public Function GetSubmissionStatus(ByVal dmcslno As String) As String
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GetSurgeryProcedureDetails(ByVal ipno As String, ByVal mhcode As String, ByVal srslno As String) As DataTable
             Throw New NotImplementedException()
         End Function
 
@@ -255,10 +159,6 @@ Namespace Cylaza.Mediware.CAS.Domain
         End Function
 
         Public Function UpdateDischargeBill(ByVal disbillDto As DischargebillDto, ByVal roomRent As List(Of RoomRentdetlDto), ByVal allServices As List(Of RoomRentdetlDto), ByVal reason As String, ByVal dacode As String, ByVal multiCredit As String) As String
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function UpdateRoomRentDetl(ByVal roomRentList As List(Of RoomRentdetlDto), ByVal type As String) As Boolean
             Throw New NotImplementedException()
         End Function
 
