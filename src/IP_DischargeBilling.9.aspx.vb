@@ -313,8 +313,8 @@ Partial Class IP_DischargeBilling
             Dim totalnet As Decimal = Nothing
             Dim Discountamt As Decimal = Nothing
             For i As Integer = 0 To rptPtRoomSearch.Items.Count - 1
-                totalnet = totalnet + Val(CType(rptPtRoomSearch.Items(i).FindControl("txtTotalNet"), TextBox).Text)
-                Discountamt = Discountamt + Val(CType(rptPtRoomSearch.Items(i).FindControl("txtDiscount"), TextBox).Text)
+                totalnet = totalnet + Val(CType(rptPtRoomSearch.Items(i).FindControl("txtTotalNet"), TextBox).Text.Replace(",", ""))
+                Discountamt = Discountamt + Val(CType(rptPtRoomSearch.Items(i).FindControl("txtDiscount"), TextBox).Text.Replace(",", ""))
             Next
             'add total to the LAbel
             CType(rptRoomRentDetl.Controls(rptRoomRentDetl.Controls.Count - 1).Controls(0).FindControl("lblGrossAmount"), TextBox).Text = FormatNumber(Grossamnt, decimalcount, TriState.UseDefault, TriState.UseDefault, TriState.False)

@@ -68,3 +68,18 @@ Public Class PageClient
         Return Regex.Matches(sel, "<option[^>]*>([^<]*)</option>", RegexOptions.IgnoreCase).Cast(Of Match)().Select(Function(m) WebUtility.HtmlDecode(m.Groups(1).Value).Trim()).ToList()
     End Function
 End Class
+
+' Reads and prepares the test database that the site uses.
+Public Class Db
+    Public Shared ReadOnly ConnectionString As String = If(Environment.GetEnvironmentVariable("DB_CONNECTION"), "Host=127.0.0.1;Port=5432;Database=dischargebilling;Username=app;Password=app")
+
+    Public Shared Function Scalar(ByVal sql As String, ParamArray values() As Object) As Object
+        Using con As New Npgsql.NpgsqlConnection(ConnectionString), cmd As New Npgsql.NpgsqlCommand(sql, con)
+            con.Open()
+            For i As Integer = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("p" & i, values(i))
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+End Class

@@ -485,3 +485,7 @@ CREATE TABLE tracelock (
 
 -- Postings to financial accounts: the last posted date per kind (LBP lab, PBP pharmacy, IPP IP).
 CREATE TABLE accountpost (mh_code varchar(10) NOT NULL, apc_flag varchar(3) NOT NULL, apd_date date NOT NULL);
+
+-- Endorsement types of an admission.
+CREATE TABLE endorsement (ec_code varchar(10) PRIMARY KEY, ecc_desc varchar(100) NOT NULL);
+ALTER TABLE ipadmission ADD COLUMN ec_code varchar(10) REFERENCES endorsement;

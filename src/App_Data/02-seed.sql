@@ -31,7 +31,7 @@ INSERT INTO scheme VALUES ('SC01', 'Senior Citizen Scheme', 'N'), ('SC02', 'Empl
 -- Masters of the admissions.
 INSERT INTO salutation VALUES ('MR', 'Mr.'), ('MRS', 'Mrs.');
 INSERT INTO patienttype VALUES ('GEN', 'General'), ('INS', 'Insured');
-INSERT INTO doctor VALUES ('DO01', 'Dr. Arun Kumar'), ('DO02', 'Dr. Meera Iyer');
+INSERT INTO doctor VALUES ('DO01', 'Arun Kumar'), ('DO02', 'Meera Iyer');
 INSERT INTO admittype VALUES ('PLN', 'Planned', 'IP');
 INSERT INTO roomcategory VALUES ('GEN', 'GENERAL'), ('SEMI', 'SEMI PRIVATE'), ('PVT', 'PRIVATE');
 INSERT INTO roomtype VALUES ('GW', 'General Ward', 'N'), ('SP', 'Semi Private Room', 'N'), ('PV', 'Private Room', 'N');

@@ -3,15 +3,15 @@ Namespace Cylaza.Mediware.CAS.Domain
     Public Class IPcreditnoteBLL
 
         Public Function FetchPastrycode(ByVal mhcode As String) As DataTable
-            Throw New NotImplementedException()
+            Return Query("SELECT p.ipc_canteencode, c.pcc_desc AS vsdesc FROM ipparam p LEFT JOIN proccategory c ON c.pc_code = p.ipc_canteencode WHERE p.mh_code = @p0", mhcode)
         End Function
 
         Public Function FetchPharmcode(ByVal mhcode As String) As DataTable
-            Throw New NotImplementedException()
+            Return Query("SELECT p.ipc_phcode, c.pcc_desc AS phdesc FROM ipparam p LEFT JOIN proccategory c ON c.pc_code = p.ipc_phcode WHERE p.mh_code = @p0", mhcode)
         End Function
 
         Public Function FetchVisitcode(ByVal mhcode As String) As DataTable
-            Throw New NotImplementedException()
+            Return Query("SELECT p.ipc_vscode, c.pcc_desc AS vsdesc FROM ipparam p LEFT JOIN proccategory c ON c.pc_code = p.ipc_vscode WHERE p.mh_code = @p0", mhcode)
         End Function
 
         Public Function GetCustomer() As DataTable

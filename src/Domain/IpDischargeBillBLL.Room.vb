@@ -2,48 +2,112 @@ Namespace Cylaza.Mediware.CAS.Domain
 
     Partial Public Class IpDischargeBillBLL
 
+        ''' <summary>The rent lines of the stays (one per occupancy and rent category) with the admission's co-pay percent and the stored room tax.</summary>
+        Private Const RoomRentSelect As String =
+            "SELECT rd.rm_slno, rm.ip_no, rm.rmc_mhcode, rd.pc_code, pc.pcc_desc, b.rt_code, b.rc_code, rm.bd_code, rm.rmc_occupby, rd.rdn_order, " &
+            "rd.rdn_amount, rd.rdn_hosamount, rd.rdn_hourrate, rd.rdn_discountper, rd.dc_code, rd.rdc_scheme AS rpc_scheme, " &
+            "CASE rd.rdc_scheme WHEN 'Y' THEN ip.ip_copaymentoer ELSE 0 END AS ip_copaymentoer, rm.rmc_taxcode, rm.rmn_taxper, rm.rmn_taxper AS taxper, " &
+            "rm.rmn_taxsplitper, rm.rmc_taxonnet, rm.rmc_taxneeded, rm.rm_pkcode, rm.rmc_rentsharetype, rm.rmc_minhourtaken, rm.rmc_insinfo, " &
+            "rd.rdn_tottax AS tottax, rd.rdn_tottaxch AS tottaxch, rd.rdn_tottaxcr AS tottaxcr, " &
+            "CASE rd.rdc_scheme WHEN 'Y' THEN rd.rdn_tottaxch ELSE 0 END AS taxinsch, CASE rd.rdc_scheme WHEN 'Y' THEN 0 ELSE rd.rdn_tottaxch END AS taxnoninsch, " &
+            "CASE rd.rdc_scheme WHEN 'Y' THEN rd.rdn_tottaxcr ELSE 0 END AS taxinscr, CASE rd.rdc_scheme WHEN 'Y' THEN 0 ELSE rd.rdn_tottaxcr END AS taxnoninscr, " &
+            "rd.rdn_taxsplit1ch AS split1ch, rd.rdn_taxsplit2ch AS split2ch, rd.rdn_taxsplit1cr AS split1cr, rd.rdn_taxsplit2cr AS split2cr " &
+            "FROM roomrentdetl rd JOIN roommove rm ON rm.rm_slno = rd.rm_slno JOIN bed b ON b.bd_code = rm.bd_code " &
+            "JOIN proccategory pc ON pc.pc_code = rd.pc_code JOIN ipadmission ip ON ip.ip_no = rm.ip_no "
+
+        ''' <summary>Whole days of a stay: release (or now, while occupied) less occupation, by date.</summary>
+        Private Const StayDays As String = "(COALESCE(rm.rmd_relesedate, LOCALTIMESTAMP)::date - rm.rmd_occupdate::date)"
+
+        ''' <summary>The rent lines of an admission; an empty room type, stay or occupant means all.</summary>
         Public Function GET_ROOMRENTDATA(ByVal ipno As String, ByVal rtcode As String, ByVal rmslno As String, ByVal occupby As String) As DataTable
-            Throw New NotImplementedException()
+            Return Query(RoomRentSelect & "WHERE rm.ip_no = @p0 AND (@p1 = '' OR b.rt_code = @p1) AND (@p2 = '' OR rd.rm_slno::text = @p2) " &
+                "AND (@p3 = '' OR rm.rmc_occupby = @p3) ORDER BY rm.rmd_occupdate, rd.rdn_order", ipno, rtcode, rmslno, occupby)
         End Function
 
+        ''' <summary>The rent lines of one stay of the admission.</summary>
         Public Function GetCategoryWiseDetl(ByVal rmslno As String, ByVal ipno As String, ByVal rtcode As String, ByVal occupby As String, ByVal dmcslno As String) As DataTable
-            Throw New NotImplementedException()
+            Return Query(RoomRentSelect & "WHERE rd.rm_slno::text = @p0 AND rm.ip_no = @p1 AND (@p2 = '' OR b.rt_code = @p2) AND (@p3 = '' OR rm.rmc_occupby = @p3) " &
+                "ORDER BY rd.rdn_order", rmslno, ipno, rtcode, occupby)
         End Function
 
         Public Function GetIsHalfDayFromBed(ByVal bdcode As String) As String
-            Throw New NotImplementedException()
+            Return Convert.ToString(Scalar("SELECT COALESCE((SELECT bdc_halfday FROM bed WHERE bd_code = @p0), 'N')", bdcode))
         End Function
 
+        ''' <summary>Days of the stay times its daily rent (all categories).</summary>
         Public Function GetPatientRommRentAmount(ByVal rmslno As String, ByVal occupby As String, ByVal ipno As String, ByVal mhcode As String) As String
-            Throw New NotImplementedException()
+            Return Convert.ToString(Scalar("SELECT COALESCE((SELECT " & StayDays & " * SUM(rd.rdn_amount) FROM roommove rm JOIN roomrentdetl rd ON rd.rm_slno = rm.rm_slno " &
+                "WHERE rm.rm_slno::text = @p0 AND rm.rmc_occupby = @p1 AND rm.ip_no = @p2 AND rm.rmc_mhcode = @p3 GROUP BY rm.rm_slno), 0)", rmslno, occupby, ipno, mhcode))
         End Function
 
+        ''' <summary>Whole days of the stay (the page adds its grace-hour and same-day rules).</summary>
         Public Function GetPatientRommRentDays(ByVal rmslno As String, ByVal occupby As String, ByVal ipno As String, ByVal mhcode As String) As String
-            Throw New NotImplementedException()
+            Return Convert.ToString(Scalar("SELECT COALESCE((SELECT " & StayDays & " FROM roommove rm " &
+                "WHERE rm.rm_slno::text = @p0 AND rm.rmc_occupby = @p1 AND rm.ip_no = @p2 AND rm.rmc_mhcode = @p3), 0)", rmslno, occupby, ipno, mhcode))
         End Function
 
+        ''' <summary>The stays of an admission in occupation order (an empty stay or room type means all), dates as text dd/MM/yyyy hh:mm:ss tt.</summary>
         Public Function GetPatientRommRentDetails(ByVal rmslno As String, ByVal query As String, ByVal ipno As String, ByVal mhcode As String, ByVal queryDate As Date, ByVal rtcode As String) As DataTable
-            Throw New NotImplementedException()
+            Return BllData.Query("SELECT rm.rm_slno, b.bdc_no, rt.rtc_desc, TO_CHAR(rm.rmd_occupdate, 'DD/MM/YYYY HH12:MI:SS AM') AS rmd_occupdate, " &
+                "TO_CHAR(rm.rmd_relesedate, 'DD/MM/YYYY HH12:MI:SS AM') AS rmd_relesedate, CASE rm.rmc_occupby WHEN 'P' THEN 'Patient' ELSE 'Bystander' END AS patienttype, " &
+                "b.rt_code AS rmc_rtcode, rm.rmc_occupby, rm.rm_pkcode AS pk_code, rm.bd_code, rm.rmc_relesetype " &
+                "FROM roommove rm JOIN bed b ON b.bd_code = rm.bd_code JOIN roomtype rt ON rt.rt_code = b.rt_code " &
+                "WHERE rm.ip_no = @p0 AND rm.rmc_mhcode = @p1 AND (@p2 = '' OR rm.rm_slno::text = @p2) AND (@p3 = '' OR b.rt_code = @p3) " &
+                "ORDER BY rm.rmd_occupdate, rm.rm_slno", ipno, mhcode, rmslno, rtcode)
         End Function
 
         Public Function GetRMDiscount(ByVal rmslno As String, ByVal ipno As String) As DataTable
-            Throw New NotImplementedException()
+            Return Query("SELECT rd.pc_code, rd.rdn_discountper FROM roomrentdetl rd JOIN roommove rm ON rm.rm_slno = rd.rm_slno " &
+                "WHERE rd.rm_slno::text = @p0 AND rm.ip_no = @p1 ORDER BY rd.rdn_order", rmslno, ipno)
         End Function
 
         Public Function GetRoomCategoryList(ByVal ipno As String) As DataTable
-            Throw New NotImplementedException()
+            Return Query("SELECT rc_code, rcc_desc FROM roomcategory ORDER BY rcc_desc")
         End Function
 
+        ''' <summary>The room lines saved on a discharge bill, in the columns of the room grid.</summary>
         Public Function GetRoomRentDetailsOnEdit(ByVal dmcslno As String) As DataTable
-            Throw New NotImplementedException()
+            Return Query("SELECT dr.drn_slno, dr.rm_slno, b.bdc_no, rt.rtc_desc, b.rt_code, dr.drn_days AS days, rm.rmc_occupby AS occupby, rm.rm_pkcode AS pk_code, " &
+                "TO_CHAR(rm.rmd_occupdate, 'DD/MM/YYYY HH12:MI:SS AM') AS rmd_occupdate, TO_CHAR(rm.rmd_relesedate, 'DD/MM/YYYY HH12:MI:SS AM') AS rmd_relesedate, " &
+                "CASE rm.rmc_occupby WHEN 'P' THEN 'Patient' ELSE 'Bystander' END AS patienttype, dr.drn_rent AS rent, dr.drn_totalnet AS totalnet, " &
+                "dr.drn_discount AS discount, dr.drn_totaltax AS totaltax " &
+                "FROM dischargeroom dr JOIN roommove rm ON rm.rm_slno = dr.rm_slno JOIN bed b ON b.bd_code = rm.bd_code JOIN roomtype rt ON rt.rt_code = b.rt_code " &
+                "WHERE dr.dmc_slno = @p0 ORDER BY rm.rmd_occupdate, dr.drn_slno", dmcslno)
         End Function
 
+        ''' <summary>The tax slab that holds a daily rent.</summary>
         Public Function GetSlabDetails(ByVal amount As Double) As DataTable
-            Throw New NotImplementedException()
+            Return Query("SELECT rs.rsc_txcode, rs.rsn_taxsplitper, tx.txn_salper FROM roomslab rs JOIN taxmaster tx ON tx.tx_code = rs.rsc_txcode " &
+                "WHERE @p0 BETWEEN rs.rsn_from AND rs.rsn_to ORDER BY rs.rsn_from LIMIT 1", amount)
         End Function
 
+        ''' <summary>
+        ''' Writes rent lines (stay rm_slno, category) in one transaction: type "T" their computed tax, type "R" the rate,
+        ''' discount percent and insured flag corrected in the room-rent grid.
+        ''' </summary>
         Public Function UpdateRoomRentDetl(ByVal roomRentList As List(Of RoomRentdetlDto), ByVal type As String) As Boolean
-            Throw New NotImplementedException()
+            Try
+                Using con = GlobalProc.GetConnection(), tran = con.BeginTransaction()
+                    For Each line As RoomRentdetlDto In roomRentList
+                        If type = "T" Then
+                            GlobalProc.ExecuteNonQuery(con, tran, "UPDATE roomrentdetl SET rdc_taxcode = @p2, rdn_taxper = @p3, rdn_taxsplitper = @p4, rdn_tottax = @p5, " &
+                                "rdn_tottaxch = @p6, rdn_tottaxcr = @p7, rdn_taxsplit1 = @p8, rdn_taxsplit2 = @p9, rdn_taxsplit1ch = @p10, rdn_taxsplit2ch = @p11, " &
+                                "rdn_taxsplit1cr = @p12, rdn_taxsplit2cr = @p13 WHERE rm_slno::text = @p0 AND pc_code = @p1",
+                                line.rmslno, line.pccode, line.Taxcode, Val(line.Taxper), Val(line.Taxsplitper), Val(line.Tottax), Val(line.Tottaxch), Val(line.Tottaxcr),
+                                Val(line.Taxsplit1), Val(line.Taxsplit2), Val(line.Taxsplit1ch), Val(line.Taxsplit2ch), Val(line.Taxsplit1cr), Val(line.Taxsplit2cr))
+                        ElseIf type = "R" Then
+                            GlobalProc.ExecuteNonQuery(con, tran, "UPDATE roomrentdetl SET rdn_amount = @p2, rdn_discountper = @p3, rdc_scheme = @p4 " &
+                                "WHERE rm_slno::text = @p0 AND pc_code = @p1", line.rmslno, line.pcode, Val(line.rdnamount), Val(line.discountperc), line.rpcscheme)
+                        End If
+                    Next
+                    tran.Commit()
+                End Using
+                Return True
+            Catch ex As Exception
+                Dim genFun As New GenFunction
+                genFun.AddToLogFile("Method : " & Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message, ex, "", "")
+                Return False
+            End Try
         End Function
 
     End Class
