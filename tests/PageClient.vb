@@ -52,6 +52,22 @@ Public Class PageClient
         Return Send(PagePath, form)
     End Function
 
+    ' Signs in and loads a patient into a new bill, as entering the number in the page does.
+    Public Function LoadPatient(ByVal user As String, ByVal number As String) As String
+        Dim html As String = SignIn(user)
+        Return PostBack(html, New Dictionary(Of String, String) From {{"__EVENTTARGET", "txtptIDserver"}, {"__EVENTARGUMENT", ""}, {"txtPatientID", number}})
+    End Function
+
+    ' The value attribute of the element whose id is given.
+    Public Shared Function Value(ByVal html As String, ByVal id As String) As String
+        Return WebUtility.HtmlDecode(Attr(Tag(html, id), "value"))
+    End Function
+
+    ' The values of one column (by control id) of a repeater, row by row.
+    Public Shared Function Column(ByVal html As String, ByVal repeater As String, ByVal control As String) As List(Of String)
+        Return Regex.Matches(html, "<[a-z]+[^>]*\sid=""" & repeater & "_ctl\d+_" & control & "_\d+""[^>]*>", RegexOptions.IgnoreCase).Cast(Of Match)().Select(Function(m) WebUtility.HtmlDecode(Attr(m.Value, "value"))).ToList()
+    End Function
+
     Public Shared Function Attr(ByVal tag As String, ByVal name As String) As String
         Dim m As Match = Regex.Match(tag, "\s" & name & "=""([^""]*)""", RegexOptions.IgnoreCase)
         Return If(m.Success, m.Groups(1).Value, Nothing)
