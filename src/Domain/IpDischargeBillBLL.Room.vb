@@ -110,6 +110,14 @@ Namespace Cylaza.Mediware.CAS.Domain
             End Try
         End Function
 
+        Public Function GetProcedureInsurance(ByVal ipno As String, ByVal ptno As String, ByVal mhcode As String, ByVal sccode As String, ByVal insslno As String, ByVal rccode As String, ByVal screen As String) As Boolean
+            Throw New NotImplementedException()
+        End Function
+
+        Public Function GetRoomtypeWiseDetails(ByVal rtcode As String, ByVal rmcode As String, ByVal sccode As String, ByVal type As String) As DataTable
+            Throw New NotImplementedException()
+        End Function
+
     End Class
 
 End Namespace

@@ -5,48 +5,8 @@ Namespace Cylaza.Mediware.CAS.Domain
 
     Partial Public Class IpDischargeBillBLL
 
-        Public Function Bl_BillCancel(ByVal dmcslno As String, ByVal usercode As String, ByVal reason As String, ByVal dacode As String, ByVal ptno As String, ByVal ipno As String, ByVal dmno As String, ByVal netamount As String, ByVal cucode As String, ByVal cacr As String) As String
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function CheckBackdaysEditing(ByVal dmcslno As String) As String
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function CheckCreditnotetatus(ByVal dmcslno As String) As String
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function CheckDischargeBilled(ByVal ptno As String, ByVal ipno As String) As Integer
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function CheckDuplicateBill(ByVal ptno As String, ByVal ipno As String) As Integer
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function CheckDuplicateIpNo(ByVal ptno As String, ByVal mhcode As String) As String
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function CheckPostingOfIP(ByVal dmcslno As String) As String
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function CreditGetReceiptAmount(ByVal dmcslno As String, ByVal mhcode As String) As String
-            Throw New NotImplementedException()
-        End Function
-
         Public Function GET_DMCSLNO(ByVal mhcode As String) As String
             Return Convert.ToString(Scalar("SELECT COALESCE(MAX(dmc_slno::integer), 0) + 1 FROM dischargebill WHERE mh_code = @p0", mhcode))
-        End Function
-
-        Public Function GET_DMNO(ByVal cacr As String, ByVal ptno As String, ByVal mhcode As String) As String
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GET_FINYEAR() As String
-            Throw New NotImplementedException()
         End Function
 
         Public Function GET_IPADMISDATA(ByVal ipno As String, ByVal mhcode As String) As DataTable
@@ -78,28 +38,8 @@ Namespace Cylaza.Mediware.CAS.Domain
             Return Query("SELECT ptc_patient, ptc_mlc AS mlc, ptc_pttype FROM patient WHERE pt_no = @p0", ptno)
         End Function
 
-        Public Function GetAllocationDetails(ByVal dmcslno As String) As String
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GetBillAllocatonDetails(ByVal dmcslno As String, ByVal ipno As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
         Public Function GetIpNoFromDischargebill(ByVal dmcslno As String) As String
             Return Convert.ToString(Scalar("SELECT ip_no FROM dischargebill WHERE dmc_slno = @p0", dmcslno))
-        End Function
-
-        Public Function GetLabBillRefundDetailBuBillNo(ByVal bmcslno As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GetMasterDetailDifference(ByVal dmcslno As String, ByVal ipno As String, ByVal topInsslno As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GetPackageBillingAmountDetails(ByVal ipno As String, ByVal pkcode As String) As DataTable
-            Throw New NotImplementedException()
         End Function
 
         Public Function GetPatientInsurance(ByVal ipno As String, ByVal mhcode As String) As DataTable
@@ -116,40 +56,12 @@ Namespace Cylaza.Mediware.CAS.Domain
                          "WHERE ip.ip_no = @p0 AND ip.mh_code = @p1", ipno, mhcode)
         End Function
 
-        Public Function GetProcedureInsurance(ByVal ipno As String, ByVal ptno As String, ByVal mhcode As String, ByVal sccode As String, ByVal insslno As String, ByVal rccode As String, ByVal screen As String) As Boolean
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GetProcedureScheme(ByVal ipno As String, ByVal ptno As String, ByVal mhcode As String, ByVal sccode As String, ByVal insslno As String, ByVal rccode As String) As String
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GetReceiptAmount(ByVal dmcslno As String, ByVal mhcode As String) As String
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GetReceiptdetails(ByVal dmcslno As String, ByVal type As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function GetRoomtypeWiseDetails(ByVal rtcode As String, ByVal rmcode As String, ByVal sccode As String, ByVal type As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
         Public Function GetScheme() As DataTable
             Return Query("SELECT sc_code AS schemecode, scc_name AS schemename FROM scheme ORDER BY scc_name")
         End Function
 
-        Public Function GetSearchData(ByVal dmcslno As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
         Public Function GetSessionDetails() As DataTable
             Return Query("SELECT pid AS sid, EXTRACT(EPOCH FROM backend_start)::bigint AS ""Serial#"" FROM pg_stat_activity WHERE pid = pg_backend_pid()")
-        End Function
-
-        Public Function GetSubmissionStatus(ByVal dmcslno As String) As String
-            Throw New NotImplementedException()
         End Function
 
         Public Function InsertBlockDischargeBill(ByVal disbillDto As DischargebillDto, ByVal mode As String) As Boolean
@@ -171,35 +83,11 @@ Namespace Cylaza.Mediware.CAS.Domain
             End Try
         End Function
 
-        Public Function ReleaseLock(ByVal disbillDto As DischargebillDto, ByVal mode As String) As Boolean
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function ReloadProcedureInsurance(ByVal ipno As String, ByVal ptno As String, ByVal mhcode As String, ByVal sccode As String, ByVal insslno As String) As Boolean
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function save_disbill(ByVal disbillDto As DischargebillDto, ByVal roomOthers As List(Of RoomRentdetlDto), ByVal roomRent As List(Of RoomRentdetlDto), ByVal allowMultiCredit As String) As String
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function SaveCoveredAllProcedures(ByVal ipno As String) As Boolean
-            Throw New NotImplementedException()
-        End Function
-
-        Public Function SearchData(ByVal condition As String) As DataTable
-            Throw New NotImplementedException()
-        End Function
-
         Public Function SelectBlockListForEditing(ByVal key As String, ByVal screen As String) As DataTable
             ' "DBIS" asks whether the discharge bill of the admission (key) is held open; other screens look up the lock of a saved bill (key).
             Return Query("SELECT t.*, u.usc_name FROM tracelock t LEFT JOIN usermaster u ON u.us_code = t.trc_eduscode " &
                          "WHERE CASE WHEN @p1 = 'DBIS' THEN t.trc_ipno = @p0 AND t.trc_screen = 'DBED' ELSE t.trc_pkslno = @p0 AND t.trc_screen = @p1 END " &
                          "ORDER BY t.trc_slno", key, screen)
-        End Function
-
-        Public Function UpdateDischargeBill(ByVal disbillDto As DischargebillDto, ByVal roomRent As List(Of RoomRentdetlDto), ByVal allServices As List(Of RoomRentdetlDto), ByVal reason As String, ByVal dacode As String, ByVal multiCredit As String) As String
-            Throw New NotImplementedException()
         End Function
 
     End Class
