@@ -13,7 +13,7 @@ Public Class PageClient
         req.CookieContainer = Cookies
         req.AllowAutoRedirect = follow
         If form IsNot Nothing Then
-            Dim body As String = String.Join("&", form.Select(Function(f) Uri.EscapeDataString(f.Key) & "=" & Uri.EscapeDataString(If(f.Value, ""))))
+            Dim body As String = String.Join("&", form.Select(Function(f) WebUtility.UrlEncode(f.Key) & "=" & WebUtility.UrlEncode(If(f.Value, ""))))
             req.Method = "POST"
             req.ContentType = "application/x-www-form-urlencoded"
             Using w As New IO.StreamWriter(req.GetRequestStream())
