@@ -2,12 +2,14 @@ Namespace Cylaza.Mediware.CAS.Domain
 
     Public Class billEditBLL
 
+        ''' <summary>The net amount the lab bill holds now (before a correction).</summary>
         Public Function GetBillAmount(ByVal bmcslno As String) As String
-            Throw New NotImplementedException()
+            Return Convert.ToString(Scalar("SELECT bmn_netamt FROM billmaster WHERE bmc_slno::text = @p0", bmcslno))
         End Function
 
+        ''' <summary>What the co-payment of the patient's last admission is taken on: G gross, N net amount.</summary>
         Public Function GetBillEditInsuraceCopay(ByVal ptno As String) As String
-            Throw New NotImplementedException()
+            Return Convert.ToString(Scalar("SELECT ip_coperbasedon FROM ipadmission WHERE pt_no = @p0 AND ipc_cancel <> 'Y' ORDER BY ipd_date DESC LIMIT 1", ptno))
         End Function
 
         ''' <summary>The procedure (lab) bills open for the bill, dated up to the day of upto.</summary>
@@ -34,8 +36,35 @@ Namespace Cylaza.Mediware.CAS.Domain
                 "AND (b.dmc_slno IS NULL OR b.dmc_slno = NULLIF(TRIM(@p1), '')) ORDER BY b.bmd_date, b.bmc_slno", ipno, dmcslno)
         End Function
 
+        ''' <summary>
+        ''' Stores corrected lab bills. The page sends the lines it shows (one bill's) with every bill: they go, in order, into the bill
+        ''' that has as many lines and whose new net amount they add up to, with that bill's new totals and a log row; other bills stay.
+        ''' </summary>
         Public Function SaveBillEditLabBill(ByVal appLog As ApplogDto, ByVal bills As List(Of BillEditDto)) As Boolean
-            Throw New NotImplementedException()
+            Try
+                Using con = GlobalProc.GetConnection(), tran = con.BeginTransaction()
+                    For Each bill As BillEditDto In bills
+                        Dim lines As DataTable = GlobalProc.ExecuteDataTable(con, tran, "SELECT pd_slno FROM billdetl WHERE bmc_slno::text = @p0 ORDER BY pd_slno", bill.BMC_SLNO)
+                        If lines.Rows.Count <> bill.billEditDtoList.Count OrElse Math.Abs(bill.billEditDtoList.Sum(Function(l) Val(l.BMN_NETAMT)) - Val(bill.BMN_NETAMT)) > 0.005 Then Continue For
+                        For i As Integer = 0 To lines.Rows.Count - 1
+                            Dim line As BillEditDto = bill.billEditDtoList(i)
+                            GlobalProc.ExecuteNonQuery(con, tran, "UPDATE billdetl SET pdn_disper = @p1, pdn_disamt = @p2, pdn_netamt = @p3, pdn_copayment = @p4 WHERE pd_slno = @p0",
+                                lines.Rows(i)("pd_slno"), Val(line.BMN_DISPER), Val(line.BMN_DISAMT), Val(line.BMN_NETAMT), Val(line.RPN_COPAYMENT))
+                        Next
+                        GlobalProc.ExecuteNonQuery(con, tran, "UPDATE billmaster SET bmn_groamt = @p1, bmn_disamt = @p2, bmn_netamt = @p3, rpn_totcopayment = @p4, " &
+                            "rpn_ptpayable = @p5, bmn_credit = @p6, bmc_recedited = 'Y', bmn_noninsured = (SELECT COALESCE(SUM(d.pdn_netamt), 0) FROM billdetl d " &
+                            "WHERE d.bmc_slno = billmaster.bmc_slno AND d.pdc_scheme <> 'Y') WHERE bmc_slno::text = @p0", bill.BMC_SLNO, Val(bill.BMN_GROAMT),
+                            Val(bill.BMN_DISAMT), Val(bill.BMN_NETAMT), Val(bill.RPN_TOTCOPAYMENT), Val(bill.RPN_PTPAYABLE), Val(bill.BMN_CREDIT))
+                        GlobalProc.ExecuteNonQuery(con, tran, "INSERT INTO billeditlog (bmc_slno, apn_before, apn_after, apc_remarks, us_code, mh_code) " &
+                            "VALUES (@p0::integer, @p1, @p2, @p3, @p4, @p5)", bill.BMC_SLNO, Val(bill.APC_BEFORE), Val(bill.BMN_NETAMT), bill.BMC_RECEDITED, bill.UserCode, bill.MH_CODE)
+                    Next
+                    tran.Commit()
+                End Using
+                Return True
+            Catch ex As Exception
+                LogError(ex)
+                Return False
+            End Try
         End Function
 
     End Class
