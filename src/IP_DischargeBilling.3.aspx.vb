@@ -134,6 +134,8 @@ Partial Public Class IP_DischargeBilling
             dt.Columns.Add("RPN_COPAYMENTPER")
             dt.Columns.Add("RPN_COPAYMENT")
             dt.Columns.Add("rpc_scheme")
+            dt.Columns.Add("ou_code")
+            dt.Columns.Add("cn_code")
 
             dt.Columns("bmn_disamt").DataType = GetType(System.Double)
             dt.Columns("BMN_NETAMT").DataType = GetType(System.Double)
@@ -230,6 +232,7 @@ Partial Public Class IP_DischargeBilling
                 rptLabBillBottom.DataSource = dt
                 rptLabBillBottom.DataBind()
                 HidRptLabBottomEdit.Value = " "
+                btnLabSave.Visible = True
             End If
             If e.CommandName = "EditItem" Then
                 HidRptLabBottomEdit.Value = "E"
@@ -292,11 +295,11 @@ Partial Public Class IP_DischargeBilling
             Dim schemetype As String
             schemetype = ""
             With rptLabBillBottom.Controls(rptLabBillBottom.Controls.Count - 1).Controls(0)
-                bmnQty = CType(.FindControl("lblFooterQty"), Label).Text
-                bmnRate = CType(.FindControl("lblFooterRate"), Label).Text
+                bmnQty = CType(.FindControl("txtFooterQty"), TextBox).Text
+                bmnRate = CType(.FindControl("txtFooterRate"), TextBox).Text
                 bmnDiscnt = CType(.FindControl("txtFooterDis"), TextBox).Text
-                bmnDisAmnt = CType(.FindControl("lblFooterDisAmnt"), Label).Text
-                coperPercnt = CType(.FindControl("lblFooterCoPercent"), Label).Text
+                bmnDisAmnt = CType(.FindControl("txtFooterDisAmnt"), TextBox).Text
+                coperPercnt = CType(.FindControl("txtFooterCoPercent"), TextBox).Text
                 bmnDisAmnt = bmnRate * bmnQty * bmnDiscnt / 100
                 bmnNetAmnt = (bmnRate * bmnQty) - bmnDisAmnt
                 disAmnt = bmnRate * bmnQty
@@ -308,8 +311,9 @@ Partial Public Class IP_DischargeBilling
                         patCopy = (disAmnt * coperPercnt) / 100
                     End If
                 End If
-                CType(.FindControl("lblFooterDisAmnt"), Label).Text = bmnDisAmnt
-                CType(.FindControl("lblFooterAmount"), Label).Text = bmnNetAmnt
+                CType(.FindControl("txtFooterDisAmnt"), TextBox).Text = bmnDisAmnt
+                CType(.FindControl("txtFooterAmount"), TextBox).Text = bmnNetAmnt
+                CType(.FindControl("txtFooterCoPaymnt"), TextBox).Text = patCopy
             End With
             _genFun.RunScript(Me, "adjheight();", False)
         Catch ex As Exception
