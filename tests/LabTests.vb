@@ -14,8 +14,7 @@ Public Class LabTests
     End Function
 
     ' Posts the form back for the target control, as the browser does: hidden fields, the patient number and the given fields,
-    ' named by the end of their names (an image button by its name and ".x", its point posted). Sent here with WebUtility.UrlEncode: Mono's
-    ' Uri.EscapeDataString, which PageClient.PostBack uses, refuses a view state as long as a loaded bill's.
+    ' named by the end of their names (an image button by its name and ".x", its point posted).
     Private Function Post(ByVal html As String, ByVal target As String, ParamArray fields() As String) As String
         Dim form As New Dictionary(Of String, String) From {{"__EVENTTARGET", target}, {"__EVENTARGUMENT", ""}, {"txtPatientID", PageClient.Value(html, "txtPatientID")}}
         For Each m As Match In Regex.Matches(html, "<input[^>]*type=""hidden""[^>]*>")
@@ -28,16 +27,7 @@ Public Class LabTests
                 form(key) = fields(i + 1)
             Next
         Next
-        Dim req As HttpWebRequest = CType(WebRequest.Create(PageClient.BaseUrl & PageClient.PagePath), HttpWebRequest)
-        req.CookieContainer = Client.Cookies
-        req.Method = "POST"
-        req.ContentType = "application/x-www-form-urlencoded"
-        Using w As New IO.StreamWriter(req.GetRequestStream())
-            w.Write(String.Join("&", form.Select(Function(f) WebUtility.UrlEncode(f.Key) & "=" & WebUtility.UrlEncode(f.Value))))
-        End Using
-        Using resp As WebResponse = req.GetResponse(), r As New IO.StreamReader(resp.GetResponseStream())
-            Return r.ReadToEnd()
-        End Using
+        Return Client.Send(PageClient.PagePath, form)
     End Function
 
     <Fact>
