@@ -110,12 +110,40 @@ Namespace Cylaza.Mediware.CAS.Domain
             End Try
         End Function
 
+        ''' <summary>
+        ''' Reprices the admission's open service lines at the tariff of billing room category rccode (the scheme's rate before the
+        ''' hospital's) and splits them again: with an insurance or scheme a covered line leaves the patient the admission's
+        ''' co-payment percent (of net when the co-payment is based on net, else of gross); any other line the patient pays in full.
+        ''' False when the category is unknown or the update fails.
+        ''' </summary>
         Public Function GetProcedureInsurance(ByVal ipno As String, ByVal ptno As String, ByVal mhcode As String, ByVal sccode As String, ByVal insslno As String, ByVal rccode As String, ByVal screen As String) As Boolean
-            Throw New NotImplementedException()
+            Try
+                If GlobalProc.ExecuteScalar("SELECT 1 FROM roomcategory WHERE rc_code = @p0", rccode) Is Nothing Then Return False
+                Using con = GlobalProc.GetConnection(), tran = con.BeginTransaction()
+                    GlobalProc.ExecuteNonQuery(con, tran, "UPDATE ipcharge c SET chn_rate = t.rate, chn_gross = ROUND(c.chn_qty * t.rate, 2) FROM ipadmission ip, " &
+                        "(SELECT DISTINCT ON (pc_code) pc_code, tfn_rate AS rate FROM tariff WHERE rc_code = @p1 AND rt_code = '' AND sc_code IN (@p2, '') " &
+                        "ORDER BY pc_code, sc_code DESC) t WHERE t.pc_code = c.pc_code AND ip.ip_no = c.ip_no AND c.ip_no = @p0 AND ip.pt_no = @p3 " &
+                        "AND ip.mh_code = @p4 AND c.chc_type = 'SVR' AND c.chc_cancel <> 'Y' AND c.dmc_slno IS NULL", ipno, rccode, sccode, ptno, mhcode)
+                    GlobalProc.ExecuteNonQuery(con, tran, "UPDATE ipcharge c SET chn_copay = CASE WHEN s.covered THEN s.share ELSE 0 END, " &
+                        "chn_ptpay = CASE WHEN s.covered THEN s.share ELSE s.net END, chn_noninsured = CASE WHEN s.covered THEN 0 ELSE s.net END " &
+                        "FROM (SELECT x.ch_slno, x.chc_scheme = 'Y' AND (@p1 <> '' OR @p2 <> '') AS covered, x.chn_gross - x.chn_discount AS net, " &
+                        "ROUND(CASE ip.ip_coperbasedon WHEN 'N' THEN x.chn_gross - x.chn_discount ELSE x.chn_gross END * ip.ip_copaymentoer / 100, 2) AS share " &
+                        "FROM ipcharge x JOIN ipadmission ip ON ip.ip_no = x.ip_no WHERE x.ip_no = @p0 AND ip.pt_no = @p3 AND ip.mh_code = @p4 " &
+                        "AND x.chc_type = 'SVR' AND x.chc_cancel <> 'Y' AND x.dmc_slno IS NULL) s WHERE c.ch_slno = s.ch_slno", ipno, sccode, insslno, ptno, mhcode)
+                    tran.Commit()
+                End Using
+                Return True
+            Catch ex As Exception
+                Dim genFun As New GenFunction
+                genFun.AddToLogFile("Method : " & Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message, ex, "", "")
+                Return False
+            End Try
         End Function
 
+        ''' <summary>The tariff of rent category type in room type rtcode of room category rmcode: the scheme's rate, else the hospital's.</summary>
         Public Function GetRoomtypeWiseDetails(ByVal rtcode As String, ByVal rmcode As String, ByVal sccode As String, ByVal type As String) As DataTable
-            Throw New NotImplementedException()
+            Return Query("SELECT tfn_rate AS rdn_amount, tfn_discountper AS discountper FROM tariff WHERE rt_code = @p0 AND rc_code = @p1 " &
+                "AND sc_code IN (@p2, '') AND pc_code = @p3 ORDER BY sc_code DESC LIMIT 1", rtcode, rmcode, sccode, type)
         End Function
 
     End Class
