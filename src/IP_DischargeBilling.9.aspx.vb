@@ -194,7 +194,6 @@ Partial Class IP_DischargeBilling
                         End If
                     End If
 
-                    noofdays = Val(hfDays.Value)
                     If Val(noofdays) = 0 And dtAdmitDateT.Date = dtDateofRelease.Date And dtPatientOccupdList.Rows(0)("RMC_RELESETYPE").ToString = "D" And Convert.ToDouble(RoomRntBasedHr) = 0 Then
                         noofdays = 1
                     End If
