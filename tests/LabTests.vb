@@ -13,21 +13,17 @@ Public Class LabTests
         Return Post(Client.LoadPatient("ADMIN", number), "btLabBill")
     End Function
 
-    ' Posts the form back for the target control, as the browser does: hidden fields, the patient number and the given fields,
-    ' named by the end of their names (an image button by its name and ".x", its point posted).
+    ' Posts the form back for the target control with the given fields, named by the end of their names (an image button by
+    ' its name and ".x", its point posted).
     Private Function Post(ByVal html As String, ByVal target As String, ParamArray fields() As String) As String
-        Dim form As New Dictionary(Of String, String) From {{"__EVENTTARGET", target}, {"__EVENTARGUMENT", ""}, {"txtPatientID", PageClient.Value(html, "txtPatientID")}}
-        For Each m As Match In Regex.Matches(html, "<input[^>]*type=""hidden""[^>]*>")
-            Dim name As String = PageClient.Attr(m.Value, "name")
-            If name IsNot Nothing AndAlso Not form.ContainsKey(name) Then form(name) = WebUtility.HtmlDecode(If(PageClient.Attr(m.Value, "value"), ""))
-        Next
+        Dim form As New Dictionary(Of String, String) From {{"__EVENTTARGET", target}, {"__EVENTARGUMENT", ""}}
         For i As Integer = 0 To fields.Length - 1 Step 2
             Dim name As String = Regex.Match(html, "name=""([^""]*" & Regex.Escape(fields(i).Replace(".x", "")) & ")""").Groups(1).Value
             For Each key As String In If(fields(i).EndsWith(".x"), {name & ".x", name & ".y"}, {name})
                 form(key) = fields(i + 1)
             Next
         Next
-        Return Client.Send(PageClient.PagePath, form)
+        Return Client.PostBack(html, form)
     End Function
 
     <Fact>

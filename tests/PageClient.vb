@@ -39,12 +39,18 @@ Public Class PageClient
         Return Send("/SignIn.aspx?user=" & Uri.EscapeDataString(user))
     End Function
 
-    ' Posts the page's form back: its hidden fields, then the given fields over them.
+    ' Posts the page's form back as a browser does: its fields (hidden and text inputs, ticked boxes, selected options, not
+    ' disabled ones), then the given fields over them.
     Public Function PostBack(ByVal html As String, ByVal fields As IDictionary(Of String, String)) As String
         Dim form As New Dictionary(Of String, String)
-        For Each m As Match In Regex.Matches(html, "<input[^>]*type=""hidden""[^>]*>", RegexOptions.IgnoreCase)
-            Dim name As Match = Regex.Match(m.Value, "name=""([^""]*)""")
-            If name.Success Then form(name.Groups(1).Value) = WebUtility.HtmlDecode(Attr(m.Value, "value"))
+        For Each m As Match In Regex.Matches(html, "<input[^>]*>", RegexOptions.IgnoreCase)
+            Dim name As String = Attr(m.Value, "name"), type As String = If(Attr(m.Value, "type"), "text")
+            If name Is Nothing OrElse m.Value.Contains("disabled=") OrElse type = "button" OrElse (type = "checkbox" AndAlso Not m.Value.Contains("checked")) Then Continue For
+            form(name) = WebUtility.HtmlDecode(If(Attr(m.Value, "value"), If(type = "checkbox", "on", "")))
+        Next
+        For Each m As Match In Regex.Matches(html, "<select[^>]*\sname=""([^""]*)""[^>]*>(.*?)</select>", RegexOptions.Singleline)
+            Dim opt As Match = Regex.Match(m.Groups(2).Value, "<option selected=""selected"" value=""([^""]*)""")
+            If opt.Success Then form(m.Groups(1).Value) = WebUtility.HtmlDecode(opt.Groups(1).Value)
         Next
         For Each f In fields
             form(f.Key) = f.Value

@@ -18,37 +18,14 @@ Public Class RoomTests
             "UPDATE ipcharge SET chn_rate = 800, chn_gross = 800, chn_copay = 0, chn_ptpay = 800, chn_noninsured = 800 WHERE ip_no = 'IP0002' AND pc_code = 'SPNU'")
     End Sub
 
-    ' Posts the form back as a browser does (hidden fields, text boxes, ticked boxes and selections), with the given fields and
-    ' then the name/value pairs over it.
+    ' Posts the form back for the target control with the given fields and then the name/value pairs over it.
     Private Function Post(ByVal html As String, ByVal target As String, ByVal fields As IDictionary(Of String, String), ParamArray pairs() As String) As String
-        Dim form As New Dictionary(Of String, String)
-        For Each m As Match In Regex.Matches(html, "<input[^>]*>", RegexOptions.IgnoreCase)
-            Dim name As String = PageClient.Attr(m.Value, "name"), type As String = If(PageClient.Attr(m.Value, "type"), "text")
-            If name Is Nothing OrElse m.Value.Contains("disabled=") OrElse type = "button" OrElse (type = "checkbox" AndAlso Not m.Value.Contains("checked")) Then Continue For
-            form(name) = WebUtility.HtmlDecode(If(PageClient.Attr(m.Value, "value"), If(type = "checkbox", "on", "")))
-        Next
-        For Each m As Match In Regex.Matches(html, "<select[^>]*\sname=""([^""]*)""[^>]*>(.*?)</select>", RegexOptions.Singleline)
-            Dim opt As Match = Regex.Match(m.Groups(2).Value, "<option selected=""selected"" value=""([^""]*)""")
-            If opt.Success Then form(m.Groups(1).Value) = WebUtility.HtmlDecode(opt.Groups(1).Value)
-        Next
-        For Each f In If(fields, New Dictionary(Of String, String))
-            form(f.Key) = f.Value
-        Next
+        Dim form As New Dictionary(Of String, String)(If(fields, New Dictionary(Of String, String)))
         For i As Integer = 0 To pairs.Length - 1 Step 2
             form(pairs(i)) = pairs(i + 1)
         Next
         form("__EVENTTARGET") = target
-        ' Sent here rather than by PageClient.PostBack: Mono's Uri.EscapeDataString refuses a loaded bill's view state (over 32K).
-        Dim req As HttpWebRequest = CType(WebRequest.Create(PageClient.BaseUrl & PageClient.PagePath), HttpWebRequest)
-        req.CookieContainer = Client.Cookies
-        req.Method = "POST"
-        req.ContentType = "application/x-www-form-urlencoded"
-        Using w As New IO.StreamWriter(req.GetRequestStream())
-            w.Write(String.Join("&", form.Select(Function(f) WebUtility.UrlEncode(f.Key) & "=" & WebUtility.UrlEncode(f.Value))))
-        End Using
-        Using r As New IO.StreamReader(req.GetResponse().GetResponseStream())
-            Return r.ReadToEnd()
-        End Using
+        Return Client.PostBack(html, form)
     End Function
 
     <Fact>
