@@ -1,0 +1,103 @@
+' The save job: a loaded bill is saved with its lines and totals, is not billed twice, and is updated when opened again.
+Public Class SaveTests
+    Implements IDisposable
+
+    Private Shared ReadOnly SaveButton As New Dictionary(Of String, String) From {{"__EVENTTARGET", "BtnTempsave"}, {"__EVENTARGUMENT", ""}}
+
+    Public Sub New()
+        Reset()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Reset()
+    End Sub
+
+    ' Takes the saved bills off the seeded admissions and undoes the discount the update test gives.
+    Private Shared Sub Reset()
+        Db.Scalar("DELETE FROM tracelock; DELETE FROM disbilladvance; DELETE FROM dischargebilldetl; DELETE FROM dischargeroomdetl; " &
+                  "DELETE FROM dischargeroom; DELETE FROM dischargebill; UPDATE ipcharge SET dmc_slno = NULL; UPDATE billmaster SET dmc_slno = NULL; " &
+                  "UPDATE surgery SET dmc_slno = NULL; UPDATE roomrentdetl SET rdn_discountper = 0 WHERE rm_slno = 1")
+    End Sub
+
+    ' Posts the page's form as a browser does (its inputs, ticked boxes and chosen options) with the given fields over it.
+    ' PageClient.PostBack sends only the hidden inputs, through Uri.EscapeDataString, which on Mono refuses a loaded bill's view state.
+    Private Shared Function Post(ByVal client As PageClient, ByVal html As String, ByVal fields As IDictionary(Of String, String)) As String
+        Dim form As New Dictionary(Of String, String)
+        For Each m As Match In Regex.Matches(html, "<input[^>]*>|<select[^>]*>.*?</select>", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+            Dim tag As String = Regex.Match(m.Value, "^<[^>]*>").Value
+            Dim name As String = PageClient.Attr(tag, "name")
+            Dim type As String = If(PageClient.Attr(tag, "type"), "select").ToLower()
+            If name Is Nothing OrElse tag.Contains(" disabled") OrElse {"submit", "button", "image"}.Contains(type) OrElse
+                ({"checkbox", "radio"}.Contains(type) AndAlso Not tag.Contains(" checked")) Then Continue For
+            If type = "select" Then tag = Regex.Match(m.Value, "<option[^>]*selected[^>]*>|$", RegexOptions.IgnoreCase).Value & Regex.Match(m.Value, "<option[^>]*>").Value
+            form(name) = WebUtility.HtmlDecode(If(PageClient.Attr(tag, "value"), If(type = "checkbox", "on", "")))
+        Next
+        For Each f In fields
+            form(f.Key) = f.Value
+        Next
+        Return Send(client, "", "application/x-www-form-urlencoded", String.Join("&", form.Select(Function(f) WebUtility.UrlEncode(f.Key) & "=" & WebUtility.UrlEncode(f.Value))))
+    End Function
+
+    ' POSTs a body to the page (or to one of its page methods); returns the answer.
+    Private Shared Function Send(ByVal client As PageClient, ByVal method As String, ByVal contentType As String, ByVal body As String) As String
+        Dim req As HttpWebRequest = CType(WebRequest.Create(PageClient.BaseUrl & PageClient.PagePath & method), HttpWebRequest)
+        req.CookieContainer = client.Cookies
+        req.Method = "POST"
+        req.ContentType = contentType
+        Using w As New IO.StreamWriter(req.GetRequestStream())
+            w.Write(body)
+        End Using
+        Using resp As WebResponse = req.GetResponse(), r As New IO.StreamReader(resp.GetResponseStream())
+            Return r.ReadToEnd()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub SaveStoresTheBillAsShownAndPromptsWithItsNumber()
+        Dim client As New PageClient()
+        Dim loaded As String = client.LoadPatient("ADMIN", "PT0001")
+        Dim html As String = Post(client, loaded, SaveButton)
+        Dim dmno As String = Db.Scalar("SELECT dm_no FROM dischargebill WHERE ip_no = 'IP0001'")
+        Assert.Matches("^DB\d{5}$", dmno)
+        Assert.Contains("Saved successfully. Bill #:" & dmno & " .Do you want to print?", html)
+        ' A line per category with the net the page showed; the totals, the advance settled and the room stay.
+        Dim shown = PageClient.Column(loaded, "rptcrdetails", "tblPRCD").Zip(PageClient.Column(loaded, "rptcrdetails", "tblNETAMT"), Function(c, n) c & " " & n)
+        Assert.Equal(String.Join(", ", shown), Db.Scalar("SELECT string_agg(p.pcc_desc || ' ' || (d.dsn_room + d.dsn_service + d.dsn_visit + d.dsn_other - d.dsn_discount)::int, ', ' " &
+                                                        "ORDER BY d.ds_slno) FROM dischargebilldetl d JOIN proccategory p ON p.pc_code = d.pc_code"))
+        Assert.Equal(PageClient.Value(loaded, "txtnetamount") & " " & PageClient.Value(loaded, "txtptpay") & " 5000",
+                     Db.Scalar("SELECT dmn_netamt::int || ' ' || dmn_finalptpayable || ' ' || (SELECT SUM(oac_amount)::int FROM disbilladvance) FROM dischargebill"))
+        Assert.Equal("4 1200.00 4800.00", Db.Scalar("SELECT drn_days::int || ' ' || drn_rent || ' ' || drn_totalnet FROM dischargeroom"))
+        ' The admission's lines are on the bill and its lock is released.
+        Assert.Equal(0L, Db.Scalar("SELECT (SELECT COUNT(*) FROM ipcharge WHERE ip_no = 'IP0001' AND dmc_slno IS NULL) + (SELECT COUNT(*) FROM tracelock)"))
+    End Sub
+
+    <Fact>
+    Public Sub SecondBillOfTheAdmissionIsRefused()
+        Dim client As New PageClient()
+        Dim loaded As String = client.LoadPatient("ADMIN", "PT0001")
+        Post(client, loaded, SaveButton)
+        Assert.Contains("ShowError('Warning','Patient already billed')", client.LoadPatient("ADMIN", "PT0001"))
+        ' The page method CheckBilled answers for the billed admission and for one not billed.
+        Assert.Equal("{""d"":""Y""} {""d"":""N""}", Send(client, "/CheckBilled", "application/json", "{""ptno"":""PT0001"",""ipno"":""IP0001""}") & " " &
+                     Send(client, "/CheckBilled", "application/json", "{""ptno"":""PT0002"",""ipno"":""IP0002""}"))
+    End Sub
+
+    <Fact>
+    Public Sub OpenedBillSavedAfterADiscountIsUpdated()
+        Dim client As New PageClient()
+        Post(client, client.LoadPatient("ADMIN", "PT0001"), SaveButton)
+        Dim slno As String = Db.Scalar("SELECT dmc_slno FROM dischargebill")
+        Dim dmno As String = Db.Scalar("SELECT dm_no FROM dischargebill")
+        ' 10 % off the room rent (as the rent correction writes it), then the bill is opened with the fields the search sets and saved.
+        Db.Scalar("UPDATE roomrentdetl SET rdn_discountper = 10 WHERE rm_slno = 1 AND pc_code = 'RENT'")
+        Dim opened As String = client.PostBack(client.SignIn("ADMIN"), New Dictionary(Of String, String) From {
+            {"__EVENTTARGET", "txtptIDserver"}, {"txtPatientID", "PT0001"}, {"hidmode", "E"}, {"hddmcslnoforprint", slno}, {"hidsrchbmno", dmno},
+            {"hidAdmit", "01/03/2024 10:00:00 AM"}, {"hidDischarge", "05/03/2024 09:00:00 AM"}})
+        Assert.Equal("8700", PageClient.Value(opened, "txtnetamount"))
+        Assert.Contains("Updated successfully.", Post(client, opened, SaveButton))
+        Assert.Equal(dmno & " 8700.00 500.00 400.00", Db.Scalar("SELECT dm_no || ' ' || dmn_netamt || ' ' || dmn_discount || ' ' || " &
+                                                                "(SELECT drn_discount FROM dischargeroom) FROM dischargebill"))
+        Assert.Equal(7L, Db.Scalar("SELECT COUNT(*) FROM dischargebilldetl"))
+    End Sub
+
+End Class
