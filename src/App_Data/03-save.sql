@@ -35,8 +35,9 @@ ALTER TABLE dischargebill
     ADD COLUMN dmc_claimsubmit char(1) NOT NULL DEFAULT 'N',   -- N: the insurance claim of the bill is not yet submitted
     ADD COLUMN dmc_editreason varchar(500), ADD COLUMN dmc_editdacode varchar(20), ADD COLUMN dmc_editus varchar(20), ADD COLUMN dmd_editdate timestamp;
 
--- The last printable bill number given per hospital (GET_DMNO). The seeded hospital rounds no amount (ipc_round 0: to a whole
--- unit, and by no rounding type): the save job rounds the patient's final payable by it.
+-- The last printable bill number given per hospital (GET_DMNO). The save job rounds the patient's final payable by ipc_round
+-- (GetRound); the seed left it NULL, on which GetRound gives Nothing and the bill was saved with 0. 0 is the default unit and,
+-- with no rounding type, amounts stay as they are.
 ALTER TABLE ipparam ADD COLUMN ipn_lastdmno integer NOT NULL DEFAULT 0;
 UPDATE ipparam SET ipc_round = 0 WHERE mh_code = 'MH01';
 
