@@ -1,5 +1,5 @@
 ' Drives the hosted site as a browser does: keeps the session cookie, signs in through the
-' stand-in, GETs the page and posts its form back with the hidden fields it carries.
+' stand-in, GETs the page, posts its form back and calls its page methods.
 Public Class PageClient
     Public Shared ReadOnly BaseUrl As String = If(Environment.GetEnvironmentVariable("SITE_URL"), "http://127.0.0.1:8080")
     Public Const PagePath As String = "/IP/DischargeBilling.aspx"
@@ -7,17 +7,16 @@ Public Class PageClient
     Public Status As HttpStatusCode
     Public Location As String
 
-    ' GET (form Nothing) or POST of url-encoded fields; returns the body, sets Status and Location.
-    Public Function Send(ByVal path As String, Optional ByVal form As IDictionary(Of String, String) = Nothing, Optional ByVal follow As Boolean = True) As String
+    ' GET (form and json Nothing), POST of url-encoded fields or POST of a JSON body; returns the body, sets Status and Location.
+    Public Function Send(ByVal path As String, Optional ByVal form As IDictionary(Of String, String) = Nothing, Optional ByVal follow As Boolean = True, Optional ByVal json As String = Nothing) As String
         Dim req As HttpWebRequest = CType(WebRequest.Create(BaseUrl & path), HttpWebRequest)
         req.CookieContainer = Cookies
         req.AllowAutoRedirect = follow
-        If form IsNot Nothing Then
-            Dim body As String = String.Join("&", form.Select(Function(f) WebUtility.UrlEncode(f.Key) & "=" & WebUtility.UrlEncode(If(f.Value, ""))))
+        If form IsNot Nothing OrElse json IsNot Nothing Then
             req.Method = "POST"
-            req.ContentType = "application/x-www-form-urlencoded"
+            req.ContentType = If(json Is Nothing, "application/x-www-form-urlencoded", "application/json")
             Using w As New IO.StreamWriter(req.GetRequestStream())
-                w.Write(body)
+                w.Write(If(json, String.Join("&", form.Select(Function(f) WebUtility.UrlEncode(f.Key) & "=" & WebUtility.UrlEncode(If(f.Value, ""))))))
             End Using
         End If
         Dim resp As HttpWebResponse
@@ -39,23 +38,28 @@ Public Class PageClient
         Return Send("/SignIn.aspx?user=" & Uri.EscapeDataString(user))
     End Function
 
-    ' Posts the page's form back as a browser does: its fields (hidden and text inputs, ticked boxes, selected options, not
-    ' disabled ones), then the given fields over them.
+    ' Posts the page's form back as a browser does: its fields (inputs, ticked boxes, chosen options; not disabled ones), then
+    ' the given fields over them.
     Public Function PostBack(ByVal html As String, ByVal fields As IDictionary(Of String, String)) As String
         Dim form As New Dictionary(Of String, String)
-        For Each m As Match In Regex.Matches(html, "<input[^>]*>", RegexOptions.IgnoreCase)
-            Dim name As String = Attr(m.Value, "name"), type As String = If(Attr(m.Value, "type"), "text")
-            If name Is Nothing OrElse m.Value.Contains("disabled=") OrElse type = "button" OrElse (type = "checkbox" AndAlso Not m.Value.Contains("checked")) Then Continue For
-            form(name) = WebUtility.HtmlDecode(If(Attr(m.Value, "value"), If(type = "checkbox", "on", "")))
-        Next
-        For Each m As Match In Regex.Matches(html, "<select[^>]*\sname=""([^""]*)""[^>]*>(.*?)</select>", RegexOptions.Singleline)
-            Dim opt As Match = Regex.Match(m.Groups(2).Value, "<option selected=""selected"" value=""([^""]*)""")
-            If opt.Success Then form(m.Groups(1).Value) = WebUtility.HtmlDecode(opt.Groups(1).Value)
+        For Each m As Match In Regex.Matches(html, "<input[^>]*>|<select[^>]*>.*?</select>", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+            Dim tag As String = Regex.Match(m.Value, "^<[^>]*>").Value
+            Dim name As String = Attr(tag, "name")
+            Dim type As String = If(Attr(tag, "type"), "select").ToLower()
+            If name Is Nothing OrElse tag.Contains(" disabled") OrElse {"submit", "button", "image"}.Contains(type) OrElse
+                ({"checkbox", "radio"}.Contains(type) AndAlso Not tag.Contains(" checked")) Then Continue For
+            If type = "select" Then tag = Regex.Match(m.Value, "<option[^>]*selected[^>]*>|$", RegexOptions.IgnoreCase).Value & Regex.Match(m.Value, "<option[^>]*>").Value
+            form(name) = WebUtility.HtmlDecode(If(Attr(tag, "value"), If(type = "checkbox", "on", "")))
         Next
         For Each f In fields
             form(f.Key) = f.Value
         Next
         Return Send(PagePath, form)
+    End Function
+
+    ' Calls a page method with a JSON body, as the page's script does; returns its JSON answer.
+    Public Function PageMethod(ByVal name As String, ByVal json As String) As String
+        Return Send(PagePath & "/" & name, json:=json)
     End Function
 
     ' Signs in and loads a patient into a new bill, as entering the number in the page does.

@@ -19,46 +19,13 @@ Public Class SaveTests
                   "UPDATE surgery SET dmc_slno = NULL; UPDATE roomrentdetl SET rdn_discountper = 0 WHERE rm_slno = 1")
     End Sub
 
-    ' Posts the page's form as a browser does (its inputs, ticked boxes and chosen options) with the given fields over it.
-    ' PageClient.PostBack sends only the hidden inputs, through Uri.EscapeDataString, which on Mono refuses a loaded bill's view state.
-    Private Shared Function Post(ByVal client As PageClient, ByVal html As String, ByVal fields As IDictionary(Of String, String)) As String
-        Dim form As New Dictionary(Of String, String)
-        For Each m As Match In Regex.Matches(html, "<input[^>]*>|<select[^>]*>.*?</select>", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
-            Dim tag As String = Regex.Match(m.Value, "^<[^>]*>").Value
-            Dim name As String = PageClient.Attr(tag, "name")
-            Dim type As String = If(PageClient.Attr(tag, "type"), "select").ToLower()
-            If name Is Nothing OrElse tag.Contains(" disabled") OrElse {"submit", "button", "image"}.Contains(type) OrElse
-                ({"checkbox", "radio"}.Contains(type) AndAlso Not tag.Contains(" checked")) Then Continue For
-            If type = "select" Then tag = Regex.Match(m.Value, "<option[^>]*selected[^>]*>|$", RegexOptions.IgnoreCase).Value & Regex.Match(m.Value, "<option[^>]*>").Value
-            form(name) = WebUtility.HtmlDecode(If(PageClient.Attr(tag, "value"), If(type = "checkbox", "on", "")))
-        Next
-        For Each f In fields
-            form(f.Key) = f.Value
-        Next
-        Return Send(client, "", "application/x-www-form-urlencoded", String.Join("&", form.Select(Function(f) WebUtility.UrlEncode(f.Key) & "=" & WebUtility.UrlEncode(f.Value))))
-    End Function
-
-    ' POSTs a body to the page (or to one of its page methods); returns the answer.
-    Private Shared Function Send(ByVal client As PageClient, ByVal method As String, ByVal contentType As String, ByVal body As String) As String
-        Dim req As HttpWebRequest = CType(WebRequest.Create(PageClient.BaseUrl & PageClient.PagePath & method), HttpWebRequest)
-        req.CookieContainer = client.Cookies
-        req.Method = "POST"
-        req.ContentType = contentType
-        Using w As New IO.StreamWriter(req.GetRequestStream())
-            w.Write(body)
-        End Using
-        Using resp As WebResponse = req.GetResponse(), r As New IO.StreamReader(resp.GetResponseStream())
-            Return r.ReadToEnd()
-        End Using
-    End Function
-
     <Fact>
     Public Sub SaveStoresTheBillAsShownAndPromptsWithItsNumber()
         Dim client As New PageClient()
         Dim loaded As String = client.LoadPatient("ADMIN", "PT0001")
-        Dim html As String = Post(client, loaded, SaveButton)
+        Dim html As String = client.PostBack(loaded, SaveButton)
         Dim dmno As String = Db.Scalar("SELECT dm_no FROM dischargebill WHERE ip_no = 'IP0001'")
-        Assert.Matches("^DB\d{5}$", dmno)
+        Assert.Matches("^\d{6}$", dmno)
         Assert.Contains("Saved successfully. Bill #:" & dmno & " .Do you want to print?", html)
         ' A line per category with the net the page showed; the totals, the advance settled and the room stay.
         Dim shown = PageClient.Column(loaded, "rptcrdetails", "tblPRCD").Zip(PageClient.Column(loaded, "rptcrdetails", "tblNETAMT"), Function(c, n) c & " " & n)
@@ -75,17 +42,17 @@ Public Class SaveTests
     Public Sub SecondBillOfTheAdmissionIsRefused()
         Dim client As New PageClient()
         Dim loaded As String = client.LoadPatient("ADMIN", "PT0001")
-        Post(client, loaded, SaveButton)
+        client.PostBack(loaded, SaveButton)
         Assert.Contains("ShowError('Warning','Patient already billed')", client.LoadPatient("ADMIN", "PT0001"))
         ' The page method CheckBilled answers for the billed admission and for one not billed.
-        Assert.Equal("{""d"":""Y""} {""d"":""N""}", Send(client, "/CheckBilled", "application/json", "{""ptno"":""PT0001"",""ipno"":""IP0001""}") & " " &
-                     Send(client, "/CheckBilled", "application/json", "{""ptno"":""PT0002"",""ipno"":""IP0002""}"))
+        Assert.Equal("{""d"":""Y""} {""d"":""N""}", client.PageMethod("CheckBilled", "{""ptno"":""PT0001"",""ipno"":""IP0001""}") & " " &
+                     client.PageMethod("CheckBilled", "{""ptno"":""PT0002"",""ipno"":""IP0002""}"))
     End Sub
 
     <Fact>
     Public Sub OpenedBillSavedAfterADiscountIsUpdated()
         Dim client As New PageClient()
-        Post(client, client.LoadPatient("ADMIN", "PT0001"), SaveButton)
+        client.PostBack(client.LoadPatient("ADMIN", "PT0001"), SaveButton)
         Dim slno As String = Db.Scalar("SELECT dmc_slno FROM dischargebill")
         Dim dmno As String = Db.Scalar("SELECT dm_no FROM dischargebill")
         ' 10 % off the room rent (as the rent correction writes it), then the bill is opened with the fields the search sets and saved.
@@ -94,7 +61,7 @@ Public Class SaveTests
             {"__EVENTTARGET", "txtptIDserver"}, {"txtPatientID", "PT0001"}, {"hidmode", "E"}, {"hddmcslnoforprint", slno}, {"hidsrchbmno", dmno},
             {"hidAdmit", "01/03/2024 10:00:00 AM"}, {"hidDischarge", "05/03/2024 09:00:00 AM"}})
         Assert.Equal("8700", PageClient.Value(opened, "txtnetamount"))
-        Assert.Contains("Updated successfully.", Post(client, opened, SaveButton))
+        Assert.Contains("Updated successfully.", client.PostBack(opened, SaveButton))
         Assert.Equal(dmno & " 8700.00 500.00 400.00", Db.Scalar("SELECT dm_no || ' ' || dmn_netamt || ' ' || dmn_discount || ' ' || " &
                                                                 "(SELECT drn_discount FROM dischargeroom) FROM dischargebill"))
         Assert.Equal(7L, Db.Scalar("SELECT COUNT(*) FROM dischargebilldetl"))

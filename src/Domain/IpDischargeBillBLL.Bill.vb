@@ -45,10 +45,10 @@ Namespace Cylaza.Mediware.CAS.Domain
             Return ReceiptAmount("C", dmcslno, mhcode)
         End Function
 
-        ''' <summary>The next printable bill number of the hospital (DB00001, DB00002, …), from its counter in the IP parameters.</summary>
+        ''' <summary>The next printable bill number of the hospital (000001, 000002, …: the search pads a number to six digits), from its counter in the IP parameters.</summary>
         Public Function GET_DMNO(ByVal cacr As String, ByVal ptno As String, ByVal mhcode As String) As String
             Dim last As Object = Scalar("UPDATE ipparam SET ipn_lastdmno = ipn_lastdmno + 1 WHERE mh_code = @p0 RETURNING ipn_lastdmno", mhcode)
-            Return If(last Is Nothing, "", "DB" & CInt(last).ToString("00000"))
+            Return If(last Is Nothing, "", CInt(last).ToString("000000"))
         End Function
 
         ''' <summary>The financial year (April to March) of today, written as 2026-27.</summary>
