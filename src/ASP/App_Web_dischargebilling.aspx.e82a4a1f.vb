@@ -195,6 +195,8 @@ Partial Public Class ip_dischargebilling_aspx
     '''</summary>
     <System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
     Private Sub __BuildControlTree(ByVal __ctrl As ip_dischargebilling_aspx)
+        ' EnableEventValidation="false" of the page directive (as every version of the page's markup has it).
+        __ctrl.EnableEventValidation = False
         ' Culture is set before any control is created, so culture-aware values in the tree use
         ' the page culture.
         Me.InitializeCulture
