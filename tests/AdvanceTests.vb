@@ -5,44 +5,14 @@ Public Class AdvanceTests
         Db.Scalar("DELETE FROM tracelock")
     End Sub
 
-    ' Posts a body with the client's cookies and returns the answer (PageClient.Send escapes values with Uri.EscapeDataString,
-    ' which refuses a value as long as a loaded bill's view state).
-    Private Shared Function Post(ByVal client As PageClient, ByVal path As String, ByVal contentType As String, ByVal body As String) As String
-        Dim req As HttpWebRequest = CType(WebRequest.Create(PageClient.BaseUrl & path), HttpWebRequest)
-        req.CookieContainer = client.Cookies
-        req.Method = "POST"
-        req.ContentType = contentType
-        Using w As New IO.StreamWriter(req.GetRequestStream())
-            w.Write(body)
-        End Using
-        Using resp As WebResponse = req.GetResponse(), r As New IO.StreamReader(resp.GetResponseStream())
-            Return r.ReadToEnd()
-        End Using
-    End Function
-
-    ' Posts the page's form back as a browser does (its hidden and text fields and ticked boxes), with the given fields over them
-    ' (Nothing: left out, as an unticked box).
-    Private Shared Function PostBack(ByVal client As PageClient, ByVal html As String, ByVal fields As IDictionary(Of String, String)) As String
-        Dim form As New Dictionary(Of String, String)
-        For Each m As Match In Regex.Matches(html, "<input[^>]*type=""(hidden|text|checkbox)""[^>]*>", RegexOptions.IgnoreCase)
-            Dim name As String = PageClient.Attr(m.Value, "name")
-            If name Is Nothing OrElse m.Value.Contains("disabled=") OrElse (m.Groups(1).Value = "checkbox" AndAlso Not m.Value.Contains("checked=")) Then Continue For
-            form(name) = If(WebUtility.HtmlDecode(PageClient.Attr(m.Value, "value")), If(m.Groups(1).Value = "checkbox", "on", ""))
-        Next
-        For Each f In fields
-            If f.Value Is Nothing Then form.Remove(f.Key) Else form(f.Key) = f.Value
-        Next
-        Return Post(client, PageClient.PagePath, "application/x-www-form-urlencoded", String.Join("&", form.Select(Function(f) WebUtility.UrlEncode(f.Key) & "=" & WebUtility.UrlEncode(If(f.Value, "")))))
-    End Function
-
     ' Posts paramData to a page method as the page's script does (JSON); returns the JSON answer.
     Private Shared Function CallPageMethod(ByVal client As PageClient, ByVal name As String, ByVal paramData As String) As String
-        Return Post(client, PageClient.PagePath & "/" & name, "application/json; charset=utf-8", "{""paramData"":" & paramData & "}")
+        Return client.PageMethod(name, "{""paramData"":" & paramData & "}")
     End Function
 
     ' Loads the bill's patient again, as pressing Enter in the patient number does.
     Private Shared Function Reload(ByVal client As PageClient, ByVal html As String) As String
-        Return PostBack(client, html, New Dictionary(Of String, String) From {{"__EVENTTARGET", "txtptIDserver"}, {"txtPatientID", PageClient.Value(html, "txtPatientID")}})
+        Return client.PostBack(html, New Dictionary(Of String, String) From {{"__EVENTTARGET", "txtptIDserver"}, {"txtPatientID", PageClient.Value(html, "txtPatientID")}})
     End Function
 
     ' The text of the element whose id is given.
@@ -57,12 +27,12 @@ Public Class AdvanceTests
         ' Advances of 4000 and 1000 against a bill of 3000: without keeping, 2000 goes back to the patient.
         Assert.Equal("5000.00", PageClient.Value(html, "txtptpayadv"))
         Assert.Equal("-2000.00", PageClient.Value(html, "txtptpay"))
-        html = PostBack(client, html, New Dictionary(Of String, String) From {{"__EVENTTARGET", "chkKeepAdvance"}, {"chkKeepAdvance", "on"}})
+        html = client.PostBack(html, New Dictionary(Of String, String) From {{"__EVENTTARGET", "chkKeepAdvance"}, {"chkKeepAdvance", "on"}})
         Assert.Equal({"3000.00", "0.00"}, PageClient.Column(html, "rptAdvance", "txtAdvSettled"))
         Assert.Equal("3000.00", PageClient.Value(html, "txtptpayadv"))
         Assert.Equal("0.00", PageClient.Value(html, "txtptpay"))
         ' Unticked, the bill takes all advances again.
-        html = PostBack(client, html, New Dictionary(Of String, String) From {{"__EVENTTARGET", "chkKeepAdvance"}, {"chkKeepAdvance", Nothing}})
+        html = client.PostBack(html, New Dictionary(Of String, String) From {{"__EVENTTARGET", "chkKeepAdvance"}, {"chkKeepAdvance", Nothing}})
         Assert.Equal("5000.00", PageClient.Value(html, "txtptpayadv"))
     End Sub
 
@@ -71,12 +41,12 @@ Public Class AdvanceTests
         Dim client As New PageClient
         Dim html As String = client.LoadPatient("RIVER", "PT0604")
         Assert.Equal({"0.00"}, PageClient.Column(html, "rptPtRoomSearch", "txtTotalTax"))
-        html = PostBack(client, html, New Dictionary(Of String, String) From {{"__EVENTTARGET", "btnTaxSetting"}, {"chkIncludeTax", "on"}})
+        html = client.PostBack(html, New Dictionary(Of String, String) From {{"__EVENTTARGET", "btnTaxSetting"}, {"chkIncludeTax", "on"}})
         ' 12 % of two days of 3000 rent and 400 nursing, the patient's, half of it the first share.
         Assert.Equal({"816.00"}, PageClient.Column(html, "rptPtRoomSearch", "txtTotalTax"))
         Assert.Equal(360D, CDec(Db.Scalar("SELECT rdn_taxsplit1ch FROM roomrentdetl d JOIN roommove m USING (rm_slno) WHERE m.ip_no = 'IP0604' AND d.pc_code = 'RENT'")))
         Assert.Equal("7616.00", PageClient.Value(Reload(client, html), "txtptpay"))
-        html = PostBack(client, html, New Dictionary(Of String, String) From {{"__EVENTTARGET", "btnTaxSetting"}, {"chkIncludeTax", Nothing}})
+        html = client.PostBack(html, New Dictionary(Of String, String) From {{"__EVENTTARGET", "btnTaxSetting"}, {"chkIncludeTax", Nothing}})
         Assert.Equal({"0.00"}, PageClient.Column(html, "rptPtRoomSearch", "txtTotalTax"))
         Assert.Equal(0D, CDec(Db.Scalar("SELECT SUM(rdn_tottax) FROM roomrentdetl d JOIN roommove m USING (rm_slno) WHERE m.ip_no = 'IP0604'")))
     End Sub
@@ -85,13 +55,13 @@ Public Class AdvanceTests
     Public Sub TemporarySchemeRepricesByItsRatesAndNoSchemeRestoresThem()
         Dim client As New PageClient
         Dim html As String = client.LoadPatient("ADMIN", "PT0602")
-        html = PostBack(client, html, New Dictionary(Of String, String) From {{"__EVENTTARGET", "BtnTemScheme"}, {"cmbscheme", "SC02"}})
+        html = client.PostBack(html, New Dictionary(Of String, String) From {{"__EVENTTARGET", "BtnTemScheme"}, {"cmbscheme", "SC02"}})
         Assert.Contains("ShowError('Info','Scheme changed')", html)
         html = Reload(client, html)
         ' The scheme's 400 a session and 250 a visit; the room has no scheme rate.
         Assert.Equal({"800", "750", "1000", "200"}, PageClient.Column(html, "rptcrdetails", "tblNETAMT"))
         Assert.Equal("Employee Health Scheme", Text(html, "lblscheme"))
-        html = PostBack(client, html, New Dictionary(Of String, String) From {{"__EVENTTARGET", "BtnTemScheme"}, {"cmbscheme", ""}})
+        html = client.PostBack(html, New Dictionary(Of String, String) From {{"__EVENTTARGET", "BtnTemScheme"}, {"cmbscheme", ""}})
         Assert.Equal({"1000", "900", "1000", "200"}, PageClient.Column(Reload(client, html), "rptcrdetails", "tblNETAMT"))
     End Sub
 

@@ -39,7 +39,7 @@ Public Class PageClient
     End Function
 
     ' Posts the page's form back as a browser does: its fields (inputs, ticked boxes, chosen options; not disabled ones), then
-    ' the given fields over them.
+    ' the given fields over them (Nothing leaves a field out, as an unticked box).
     Public Function PostBack(ByVal html As String, ByVal fields As IDictionary(Of String, String)) As String
         Dim form As New Dictionary(Of String, String)
         For Each m As Match In Regex.Matches(html, "<input[^>]*>|<select[^>]*>.*?</select>", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
@@ -52,7 +52,7 @@ Public Class PageClient
             form(name) = WebUtility.HtmlDecode(If(Attr(tag, "value"), If(type = "checkbox", "on", "")))
         Next
         For Each f In fields
-            form(f.Key) = f.Value
+            If f.Value Is Nothing Then form.Remove(f.Key) Else form(f.Key) = f.Value
         Next
         Return Send(PagePath, form)
     End Function
