@@ -1,5 +1,6 @@
 Imports System.Reflection
 Imports Cylaza.Mediware.CAS.SqlDataLayer
+Imports Npgsql
 
 Namespace Cylaza.Mediware.CAS.Domain
 
@@ -26,6 +27,20 @@ Namespace Cylaza.Mediware.CAS.Domain
             Catch ex As Exception
                 LogError(ex)
                 Return Nothing
+            End Try
+        End Function
+
+        ''' <summary>Runs work in one transaction, kept when work gives True; False (and the error logged) otherwise.</summary>
+        Friend Function InTransaction(ByVal work As Func(Of NpgsqlConnection, NpgsqlTransaction, Boolean)) As Boolean
+            Try
+                Using con As NpgsqlConnection = GlobalProc.GetConnection(), tran As NpgsqlTransaction = con.BeginTransaction()
+                    If Not work(con, tran) Then Return False
+                    tran.Commit()
+                    Return True
+                End Using
+            Catch ex As Exception
+                LogError(ex)
+                Return False
             End Try
         End Function
 

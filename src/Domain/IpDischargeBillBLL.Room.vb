@@ -86,8 +86,7 @@ Namespace Cylaza.Mediware.CAS.Domain
         ''' discount percent and insured flag corrected in the room-rent grid.
         ''' </summary>
         Public Function UpdateRoomRentDetl(ByVal roomRentList As List(Of RoomRentdetlDto), ByVal type As String) As Boolean
-            Try
-                Using con = GlobalProc.GetConnection(), tran = con.BeginTransaction()
+            Return InTransaction(Function(con, tran)
                     For Each line As RoomRentdetlDto In roomRentList
                         If type = "T" Then
                             GlobalProc.ExecuteNonQuery(con, tran, "UPDATE roomrentdetl SET rdc_taxcode = @p2, rdn_taxper = @p3, rdn_taxsplitper = @p4, rdn_tottax = @p5, " &
@@ -100,14 +99,8 @@ Namespace Cylaza.Mediware.CAS.Domain
                                 "WHERE rm_slno::text = @p0 AND pc_code = @p1", line.rmslno, line.pcode, Val(line.rdnamount), Val(line.discountperc), line.rpcscheme)
                         End If
                     Next
-                    tran.Commit()
-                End Using
-                Return True
-            Catch ex As Exception
-                Dim genFun As New GenFunction
-                genFun.AddToLogFile("Method : " & Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message, ex, "", "")
-                Return False
-            End Try
+                    Return True
+                End Function)
         End Function
 
         ''' <summary>
@@ -117,9 +110,8 @@ Namespace Cylaza.Mediware.CAS.Domain
         ''' False when the category is unknown or the update fails.
         ''' </summary>
         Public Function GetProcedureInsurance(ByVal ipno As String, ByVal ptno As String, ByVal mhcode As String, ByVal sccode As String, ByVal insslno As String, ByVal rccode As String, ByVal screen As String) As Boolean
-            Try
-                If GlobalProc.ExecuteScalar("SELECT 1 FROM roomcategory WHERE rc_code = @p0", rccode) Is Nothing Then Return False
-                Using con = GlobalProc.GetConnection(), tran = con.BeginTransaction()
+            If Scalar("SELECT 1 FROM roomcategory WHERE rc_code = @p0", rccode) Is Nothing Then Return False
+            Return InTransaction(Function(con, tran)
                     GlobalProc.ExecuteNonQuery(con, tran, "UPDATE ipcharge c SET chn_rate = t.rate, chn_gross = ROUND(c.chn_qty * t.rate, 2) FROM ipadmission ip, " &
                         "(SELECT DISTINCT ON (pc_code) pc_code, tfn_rate AS rate FROM tariff WHERE rc_code = @p1 AND rt_code = '' AND sc_code IN (@p2, '') " &
                         "ORDER BY pc_code, sc_code DESC) t WHERE t.pc_code = c.pc_code AND ip.ip_no = c.ip_no AND c.ip_no = @p0 AND ip.pt_no = @p3 " &
@@ -130,14 +122,8 @@ Namespace Cylaza.Mediware.CAS.Domain
                         "ROUND(CASE ip.ip_coperbasedon WHEN 'N' THEN x.chn_gross - x.chn_discount ELSE x.chn_gross END * ip.ip_copaymentoer / 100, 2) AS share " &
                         "FROM ipcharge x JOIN ipadmission ip ON ip.ip_no = x.ip_no WHERE x.ip_no = @p0 AND ip.pt_no = @p3 AND ip.mh_code = @p4 " &
                         "AND x.chc_type = 'SVR' AND x.chc_cancel <> 'Y' AND x.dmc_slno IS NULL) s WHERE c.ch_slno = s.ch_slno", ipno, sccode, insslno, ptno, mhcode)
-                    tran.Commit()
-                End Using
-                Return True
-            Catch ex As Exception
-                Dim genFun As New GenFunction
-                genFun.AddToLogFile("Method : " & Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message, ex, "", "")
-                Return False
-            End Try
+                    Return True
+                End Function)
         End Function
 
         ''' <summary>The tariff of rent category type in room type rtcode of room category rmcode: the scheme's rate, else the hospital's.</summary>

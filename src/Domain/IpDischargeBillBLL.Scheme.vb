@@ -39,8 +39,7 @@ Namespace Cylaza.Mediware.CAS.Domain
         ''' else non-insured, the net. The values go in as @p0 (the admission) and on.
         ''' </summary>
         Private Function ChangeCharges(ByVal ipno As String, ByVal change As String, ByVal reprice As String, ByVal ParamArray values() As Object) As Boolean
-            Try
-                Using con = GlobalProc.GetConnection(), tran = con.BeginTransaction()
+            Return InTransaction(Function(con, tran)
                     If GlobalProc.ExecuteNonQuery(con, tran, change, values) = 0 Then Return False
                     If reprice IsNot Nothing Then GlobalProc.ExecuteNonQuery(con, tran, reprice, values)
                     GlobalProc.ExecuteNonQuery(con, tran, "WITH s AS (SELECT c.ch_slno, CASE c.chc_scheme WHEN 'Y' THEN ROUND(ip.ip_copaymentoer * " &
@@ -48,13 +47,8 @@ Namespace Cylaza.Mediware.CAS.Domain
                         "CASE c.chc_scheme WHEN 'Y' THEN 0 ELSE c.chn_gross - c.chn_discount END AS noninsured " &
                         "FROM ipcharge c JOIN ipadmission ip ON ip.ip_no = c.ip_no WHERE " & OpenCharges & ") " &
                         "UPDATE ipcharge c SET chn_copay = s.copay, chn_noninsured = s.noninsured, chn_ptpay = s.copay + s.noninsured FROM s WHERE c.ch_slno = s.ch_slno", ipno)
-                    tran.Commit()
-                End Using
-                Return True
-            Catch ex As Exception
-                LogError(ex)
-                Return False
-            End Try
+                    Return True
+                End Function)
         End Function
 
     End Class

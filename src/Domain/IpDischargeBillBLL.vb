@@ -1,5 +1,4 @@
 Imports Cylaza.Mediware.CAS.SqlDataLayer
-Imports Npgsql
 
 Namespace Cylaza.Mediware.CAS.Domain
 
@@ -67,20 +66,14 @@ Namespace Cylaza.Mediware.CAS.Domain
         Public Function InsertBlockDischargeBill(ByVal disbillDto As DischargebillDto, ByVal mode As String) As Boolean
             ' Holds the bill open for this web session: its earlier lock row is replaced, so a reload keeps one row.
             Dim sessionId As String = HttpContext.Current.Session.SessionID
-            Try
-                Using con As NpgsqlConnection = GlobalProc.GetConnection(), tran As NpgsqlTransaction = con.BeginTransaction()
+            Return InTransaction(Function(con, tran)
                     GlobalProc.ExecuteNonQuery(con, tran, "DELETE FROM tracelock WHERE trc_screen = @p0 AND trc_ipno = @p1 AND trc_websessionid = @p2", disbillDto.Trc_Screen, disbillDto.IP_NO, sessionId)
                     GlobalProc.ExecuteNonQuery(con, tran, "INSERT INTO tracelock (trc_module, trc_screen, trc_pkslno, trc_ipno, trc_machine, trc_websessionid, trc_eduscode, " &
                                                "trc_osuser, trn_orasid, trc_oraserial) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9)",
                                                disbillDto.Trc_Module, disbillDto.Trc_Screen, disbillDto.Trc_Pkslno, disbillDto.IP_NO, disbillDto.Trc_Machine, sessionId,
                                                disbillDto.Trc_Eduscode, disbillDto.Trc_Osuser, disbillDto.Trn_Orasid, disbillDto.Trc_Oraserial)
-                    tran.Commit()
-                End Using
-                Return True
-            Catch ex As Exception
-                LogError(ex)
-                Return False
-            End Try
+                    Return True
+                End Function)
         End Function
 
         Public Function SelectBlockListForEditing(ByVal key As String, ByVal screen As String) As DataTable

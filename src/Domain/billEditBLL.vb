@@ -41,8 +41,7 @@ Namespace Cylaza.Mediware.CAS.Domain
         ''' that has as many lines and whose new net amount they add up to, with that bill's new totals and a log row; other bills stay.
         ''' </summary>
         Public Function SaveBillEditLabBill(ByVal appLog As ApplogDto, ByVal bills As List(Of BillEditDto)) As Boolean
-            Try
-                Using con = GlobalProc.GetConnection(), tran = con.BeginTransaction()
+            Return InTransaction(Function(con, tran)
                     For Each bill As BillEditDto In bills
                         Dim lines As DataTable = GlobalProc.ExecuteDataTable(con, tran, "SELECT pd_slno FROM billdetl WHERE bmc_slno::text = @p0 ORDER BY pd_slno", bill.BMC_SLNO)
                         If lines.Rows.Count <> bill.billEditDtoList.Count OrElse Math.Abs(bill.billEditDtoList.Sum(Function(l) Val(l.BMN_NETAMT)) - Val(bill.BMN_NETAMT)) > 0.005 Then Continue For
@@ -58,13 +57,8 @@ Namespace Cylaza.Mediware.CAS.Domain
                         GlobalProc.ExecuteNonQuery(con, tran, "INSERT INTO billeditlog (bmc_slno, apn_before, apn_after, apc_remarks, us_code, mh_code) " &
                             "VALUES (@p0::integer, @p1, @p2, @p3, @p4, @p5)", bill.BMC_SLNO, Val(bill.APC_BEFORE), Val(bill.BMN_NETAMT), bill.BMC_RECEDITED, bill.UserCode, bill.MH_CODE)
                     Next
-                    tran.Commit()
-                End Using
-                Return True
-            Catch ex As Exception
-                LogError(ex)
-                Return False
-            End Try
+                    Return True
+                End Function)
         End Function
 
     End Class
