@@ -2,8 +2,30 @@ Namespace Cylaza.Mediware.CAS.Domain
 
     Partial Public Class IpDischargeBillBLL
 
+        ''' <summary>
+        ''' Cancels a bill in one transaction: it is marked cancelled (C) with the reason, authority, user and time; the charges, bills and
+        ''' surgeries it held are open again for a new bill, the advances it settled are released, and the cancel goes to the application log.
+        ''' Returns "1", or "0" when no bill was cancelled.
+        ''' </summary>
         Public Function Bl_BillCancel(ByVal dmcslno As String, ByVal usercode As String, ByVal reason As String, ByVal dacode As String, ByVal ptno As String, ByVal ipno As String, ByVal dmno As String, ByVal netamount As String, ByVal cucode As String, ByVal cacr As String) As String
-            Throw New NotImplementedException()
+            Try
+                Using con = GlobalProc.GetConnection(), tran = con.BeginTransaction()
+                    If GlobalProc.ExecuteNonQuery(con, tran, "UPDATE dischargebill SET dmc_cancel = 'C', dmc_cancelreason = @p1, dmc_canceldacode = NULLIF(@p2, ''), " &
+                                                  "dmc_cancelus = @p3, dmd_canceldate = now() WHERE dmc_slno = @p0 AND dmc_cancel <> 'C'", dmcslno, reason, dacode, usercode) = 0 Then Return "0"
+                    For Each table As String In {"ipcharge", "billmaster", "surgery"}
+                        GlobalProc.ExecuteNonQuery(con, tran, "UPDATE " & table & " SET dmc_slno = NULL WHERE dmc_slno = @p0", dmcslno)
+                    Next
+                    GlobalProc.ExecuteNonQuery(con, tran, "UPDATE disbilladvance SET oac_cancel = 'Y' WHERE dmc_slno = @p0", dmcslno)
+                    GlobalProc.ExecuteNonQuery(con, tran, "INSERT INTO applog (mh_code, alc_module, alc_screen, alc_action, alc_pkslno, alc_refno, pt_no, ip_no, cu_code, " &
+                        "alc_cacr, aln_amount, alc_reason, da_code, us_code) SELECT mh_code, 'IP', 'DISCHARGEBILL', 'CANCEL', dmc_slno, @p1, @p2, @p3, NULLIF(@p4, ''), " &
+                        "@p5, @p6, @p7, NULLIF(@p8, ''), @p9 FROM dischargebill WHERE dmc_slno = @p0", dmcslno, dmno, ptno, ipno, cucode, cacr, Num(netamount), reason, dacode, usercode)
+                    tran.Commit()
+                End Using
+                Return "1"
+            Catch ex As Exception
+                LogError(ex)
+                Return "0"
+            End Try
         End Function
 
         ''' <summary>Why a bill of an earlier day may no longer be edited; "" for a bill of today.</summary>
@@ -103,8 +125,16 @@ Namespace Cylaza.Mediware.CAS.Domain
             Return Convert.ToString(Scalar("SELECT COALESCE((SELECT dmc_claimsubmit FROM dischargebill WHERE dmc_slno = @p0), 'N')", dmcslno))
         End Function
 
+        ''' <summary>Releases the edit locks that this machine holds on the admission's bill (in edit mode E also those on the bill's serial).</summary>
         Public Function ReleaseLock(ByVal disbillDto As DischargebillDto, ByVal mode As String) As Boolean
-            Throw New NotImplementedException()
+            Try
+                GlobalProc.ExecuteNonQuery("DELETE FROM tracelock WHERE trc_screen = 'DBED' AND trc_machine = @p2 AND (trc_ipno = @p0 OR (@p3 = 'E' AND trc_pkslno = @p1))",
+                                           If(disbillDto.IP_NO, ""), If(disbillDto.DMC_SLNO, ""), disbillDto.Trc_Machine, If(mode, ""))
+                Return True
+            Catch ex As Exception
+                LogError(ex)
+                Return False
+            End Try
         End Function
 
         ''' <summary>
