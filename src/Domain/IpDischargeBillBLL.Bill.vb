@@ -63,8 +63,12 @@ Namespace Cylaza.Mediware.CAS.Domain
                                            "THEN 'Y' ELSE 'N' END", dmcslno))
         End Function
 
+        ''' <summary>The live allocations of the bill's credit in customers' payments (Type Top-up: to the customer that took the co-payment).</summary>
         Public Function GetBillAllocatonDetails(ByVal dmcslno As String, ByVal ipno As String) As DataTable
-            Throw New NotImplementedException()
+            Return Query("SELECT a.dp_no, a.dpd_date, CASE WHEN a.cu_code = b.dmc_copayded_cucode THEN 'Top-up' ELSE 'Credit' END AS type, c.cuc_name, " &
+                "a.dpn_allocamt AS alloc_amt, a.dpn_discount AS discount, a.dpn_allocamt + a.dpn_discount AS settled_amt FROM billallocation a " &
+                "JOIN dischargebill b ON b.dmc_slno = a.dmc_slno LEFT JOIN customer c ON c.cu_code = a.cu_code " &
+                "WHERE a.dmc_slno = @p0 AND b.ip_no = @p1 AND a.dpc_cancel = 'N' ORDER BY a.dpd_date", dmcslno, ipno)
         End Function
 
         ''' <summary>The saved totals of the bill (Mast*, none for a new bill) beside the sums of the lines it holds or may take (Det*, room rent aside: the page adds it).</summary>
@@ -90,12 +94,24 @@ Namespace Cylaza.Mediware.CAS.Domain
             Return ReceiptAmount("P", dmcslno, mhcode)
         End Function
 
+        ''' <summary>What the live receipts of the bill settled (type SC: the patient's, negative for a refund) and the discount given there; no row without receipts.</summary>
         Public Function GetReceiptdetails(ByVal dmcslno As String, ByVal type As String) As DataTable
-            Throw New NotImplementedException()
+            Return Query("SELECT SUM(rcn_amount) AS settlement, SUM(rcn_discount) AS discount FROM ipreceipt WHERE dmc_slno = @p0 AND rcc_cancel = 'N' " &
+                         "AND rcc_type = @p1 HAVING COUNT(*) > 0", dmcslno, If(type = "SC", "P", type))
         End Function
 
+        ''' <summary>A saved bill as one row per line (its category, amounts, shares and taxes), each with the master's fields.</summary>
         Public Function GetSearchData(ByVal dmcslno As String) As DataTable
-            Throw New NotImplementedException()
+            Return Query("SELECT m.dmc_slno, m.dmc_sendforapproval, m.dmc_detmodified, m.dmc_cancel, m.dmc_desc, m.cu_code, m.do_code, d.doc_name, " &
+                "(SELECT MAX(a.dp_no) FROM billallocation a WHERE a.dmc_slno = m.dmc_slno AND a.dpc_cancel = 'N') AS dpc_slno, m.dmc_empcode, " &
+                "e.emc_name AS name, m.dmc_copayded_split, m.dmc_copayded_insslno, m.dmc_cacr, m.dmn_finalptpayable, m.rpn_totcopayment, m.dmn_cessch, " &
+                "m.dmn_salestaxch, m.dmn_cesscr, m.dmn_salestaxcr, m.dmn_credit, m.dmn_advancecr, m.dmn_advancech, c.pcc_desc, l.pc_code, l.pk_code, " &
+                "l.dsn_room + l.dsn_service + l.dsn_visit + l.dsn_nursing + l.dsn_surgery + l.dsn_other AS gross, l.dsn_retgross, l.dsn_discount, " &
+                "l.dsn_retdis, l.dsn_inssaletax AS taxcr, l.dsn_inscess AS cesscr, l.dsn_noninssaletax AS taxch, l.dsn_noninscess AS cessch, " &
+                "l.dsn_ptpayable, l.dsn_packageamt, l.dsn_packageadjamt, l.dsn_notinsured, l.rpn_copayment, l.dsn_copaytaxch AS instaxch, " &
+                "l.dsn_taxsplit1ch AS split1ch, l.dsn_taxsplit2ch AS split2ch, l.dsn_taxsplit1cr AS split1cr, l.dsn_taxsplit2cr AS split2cr " &
+                "FROM dischargebill m JOIN dischargebilldetl l ON l.dmc_slno = m.dmc_slno LEFT JOIN proccategory c ON c.pc_code = l.pc_code " &
+                "LEFT JOIN doctor d ON d.do_code = m.do_code LEFT JOIN employee e ON e.em_code = m.dmc_empcode WHERE m.dmc_slno = @p0 ORDER BY l.ds_slno", dmcslno)
         End Function
 
         ''' <summary>"N" while the insurance claim of the bill is not submitted.</summary>
@@ -127,13 +143,20 @@ Namespace Cylaza.Mediware.CAS.Domain
             End Try
         End Function
 
+        ''' <summary>The bills that the page's condition (" And …" on Disbillmast, Ipadmiss and Patinsurance) finds, latest first.</summary>
         Public Function SearchData(ByVal condition As String) As DataTable
-            Throw New NotImplementedException()
+            Return Query("SELECT Disbillmast.dmc_slno, Disbillmast.dm_no, Disbillmast.dmd_date, Disbillmast.dmc_cacr, Disbillmast.dmc_cancel, " &
+                "Disbillmast.pt_no, Disbillmast.ip_no, Ipadmiss.ptc_ptname, Disbillmast.dmn_netamt, Disbillmast.dmn_finalptpayable, " &
+                "Disbillmast.dmn_finalcredit, u.usc_name, i.inc_desc AS insurance FROM dischargebill Disbillmast JOIN (SELECT a.ip_no, a.ins_slno, " &
+                "p.ptc_ptname FROM ipadmission a JOIN patient p ON p.pt_no = a.pt_no) Ipadmiss ON Ipadmiss.ip_no = Disbillmast.ip_no " &
+                "LEFT JOIN patientinsurance Patinsurance ON Patinsurance.ins_slno = Ipadmiss.ins_slno LEFT JOIN insurance i ON i.in_code = Patinsurance.in_code " &
+                "LEFT JOIN usermaster u ON u.us_code = Disbillmast.us_code WHERE true " & condition & " ORDER BY Disbillmast.dmd_date DESC, Disbillmast.dm_no DESC")
         End Function
 
         ''' <summary>
         ''' Updates a saved bill in one transaction: its master but for serial, number, year, state and maker, with who changed it,
-        ''' why and on whose discount authority; its lines, room lines and advances are written anew as for save_disbill.
+        ''' why and on whose discount authority; its lines, room lines and advances are written anew as for save_disbill, so its
+        ''' details agree with it again (dmc_detmodified N).
         ''' Returns the bill serial, or "" when it failed.
         ''' </summary>
         Public Function UpdateDischargeBill(ByVal disbillDto As DischargebillDto, ByVal roomRent As List(Of RoomRentdetlDto), ByVal allServices As List(Of RoomRentdetlDto), ByVal reason As String, ByVal dacode As String, ByVal multiCredit As String) As String
@@ -146,7 +169,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                 Dim values As New List(Of Object) From {disbillDto.DMC_SLNO, reason, dacode, disbillDto.US_CODE}
                 values.AddRange(cols.Values)
                 Using con = GlobalProc.GetConnection(), tran = con.BeginTransaction()
-                    If GlobalProc.ExecuteNonQuery(con, tran, "UPDATE dischargebill SET dmc_editreason = @p1, dmc_editdacode = @p2, dmc_editus = @p3, dmd_editdate = now(), " &
+                    If GlobalProc.ExecuteNonQuery(con, tran, "UPDATE dischargebill SET dmc_detmodified = 'N', dmc_editreason = @p1, dmc_editdacode = @p2, dmc_editus = @p3, dmd_editdate = now(), " &
                                                   String.Join(", ", cols.Keys.Select(Function(c, i) c & " = COALESCE(@p" & (i + 4) & ", " & c & ")")) &
                                                   " WHERE dmc_slno = @p0", values.ToArray()) = 0 Then Return ""
                     For Each table As String In {"dischargebilldetl", "dischargeroomdetl", "dischargeroom", "disbilladvance"}
