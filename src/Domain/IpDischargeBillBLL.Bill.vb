@@ -8,10 +8,9 @@ Namespace Cylaza.Mediware.CAS.Domain
         ''' Returns "1", or "0" when no bill was cancelled.
         ''' </summary>
         Public Function Bl_BillCancel(ByVal dmcslno As String, ByVal usercode As String, ByVal reason As String, ByVal dacode As String, ByVal ptno As String, ByVal ipno As String, ByVal dmno As String, ByVal netamount As String, ByVal cucode As String, ByVal cacr As String) As String
-            Try
-                Using con = GlobalProc.GetConnection(), tran = con.BeginTransaction()
+            Return If(InTransaction(Function(con, tran)
                     If GlobalProc.ExecuteNonQuery(con, tran, "UPDATE dischargebill SET dmc_cancel = 'C', dmc_cancelreason = @p1, dmc_canceldacode = NULLIF(@p2, ''), " &
-                                                  "dmc_cancelus = @p3, dmd_canceldate = now() WHERE dmc_slno = @p0 AND dmc_cancel <> 'C'", dmcslno, reason, dacode, usercode) = 0 Then Return "0"
+                                                  "dmc_cancelus = @p3, dmd_canceldate = now() WHERE dmc_slno = @p0 AND dmc_cancel <> 'C'", dmcslno, reason, dacode, usercode) = 0 Then Return False
                     For Each table As String In {"ipcharge", "billmaster", "surgery"}
                         GlobalProc.ExecuteNonQuery(con, tran, "UPDATE " & table & " SET dmc_slno = NULL WHERE dmc_slno = @p0", dmcslno)
                     Next
@@ -19,13 +18,8 @@ Namespace Cylaza.Mediware.CAS.Domain
                     GlobalProc.ExecuteNonQuery(con, tran, "INSERT INTO applog (mh_code, alc_module, alc_screen, alc_action, alc_pkslno, alc_refno, pt_no, ip_no, cu_code, " &
                         "alc_cacr, aln_amount, alc_reason, da_code, us_code) SELECT mh_code, 'IP', 'DISCHARGEBILL', 'CANCEL', dmc_slno, @p1, @p2, @p3, NULLIF(@p4, ''), " &
                         "@p5, @p6, @p7, NULLIF(@p8, ''), @p9 FROM dischargebill WHERE dmc_slno = @p0", dmcslno, dmno, ptno, ipno, cucode, cacr, Num(netamount), reason, dacode, usercode)
-                    tran.Commit()
-                End Using
-                Return "1"
-            Catch ex As Exception
-                LogError(ex)
-                Return "0"
-            End Try
+                    Return True
+                End Function), "1", "0")
         End Function
 
         ''' <summary>Why a bill of an earlier day may no longer be edited; "" for a bill of today.</summary>
@@ -159,18 +153,12 @@ Namespace Cylaza.Mediware.CAS.Domain
         ''' and its lock is released. Returns the bill number, or "" when it failed.
         ''' </summary>
         Public Function save_disbill(ByVal disbillDto As DischargebillDto, ByVal roomOthers As List(Of RoomRentdetlDto), ByVal roomRent As List(Of RoomRentdetlDto), ByVal allowMultiCredit As String) As String
-            Try
-                If disbillDto.DMC_CANCEL = "" Then disbillDto.DMC_CANCEL = "N"
-                Using con = GlobalProc.GetConnection(), tran = con.BeginTransaction()
+            If disbillDto.DMC_CANCEL = "" Then disbillDto.DMC_CANCEL = "N"
+            Return If(InTransaction(Function(con, tran)
                     InsertRow(con, tran, "dischargebill", disbillDto)
                     WriteBillLines(con, tran, disbillDto, roomOthers, roomRent)
-                    tran.Commit()
-                End Using
-                Return disbillDto.DM_NO
-            Catch ex As Exception
-                LogError(ex)
-                Return ""
-            End Try
+                    Return True
+                End Function), disbillDto.DM_NO, "")
         End Function
 
         ''' <summary>The bills that the page's condition (" And …" on Disbillmast, Ipadmiss and Patinsurance) finds, latest first.</summary>
@@ -190,29 +178,23 @@ Namespace Cylaza.Mediware.CAS.Domain
         ''' Returns the bill serial, or "" when it failed.
         ''' </summary>
         Public Function UpdateDischargeBill(ByVal disbillDto As DischargebillDto, ByVal roomRent As List(Of RoomRentdetlDto), ByVal allServices As List(Of RoomRentdetlDto), ByVal reason As String, ByVal dacode As String, ByVal multiCredit As String) As String
-            Try
-                If disbillDto.DMC_MULTICREDITDISBILL Is Nothing Then disbillDto.DMC_MULTICREDITDISBILL = multiCredit
-                Dim cols As Dictionary(Of String, Object) = Columns(disbillDto)
-                For Each key As String In {"DMC_SLNO", "DM_NO", "DMC_FINYEAR", "DMC_CANCEL", "US_CODE"}
-                    cols.Remove(key)
-                Next
-                Dim values As New List(Of Object) From {disbillDto.DMC_SLNO, reason, dacode, disbillDto.US_CODE}
-                values.AddRange(cols.Values)
-                Using con = GlobalProc.GetConnection(), tran = con.BeginTransaction()
+            If disbillDto.DMC_MULTICREDITDISBILL Is Nothing Then disbillDto.DMC_MULTICREDITDISBILL = multiCredit
+            Dim cols As Dictionary(Of String, Object) = Columns(disbillDto)
+            For Each key As String In {"DMC_SLNO", "DM_NO", "DMC_FINYEAR", "DMC_CANCEL", "US_CODE"}
+                cols.Remove(key)
+            Next
+            Dim values As New List(Of Object) From {disbillDto.DMC_SLNO, reason, dacode, disbillDto.US_CODE}
+            values.AddRange(cols.Values)
+            Return If(InTransaction(Function(con, tran)
                     If GlobalProc.ExecuteNonQuery(con, tran, "UPDATE dischargebill SET dmc_detmodified = 'N', dmc_editreason = @p1, dmc_editdacode = @p2, dmc_editus = @p3, dmd_editdate = now(), " &
                                                   String.Join(", ", cols.Keys.Select(Function(c, i) c & " = COALESCE(@p" & (i + 4) & ", " & c & ")")) &
-                                                  " WHERE dmc_slno = @p0", values.ToArray()) = 0 Then Return ""
+                                                  " WHERE dmc_slno = @p0", values.ToArray()) = 0 Then Return False
                     For Each table As String In {"dischargebilldetl", "dischargeroomdetl", "dischargeroom", "disbilladvance"}
                         GlobalProc.ExecuteNonQuery(con, tran, "DELETE FROM " & table & " WHERE dmc_slno = @p0", disbillDto.DMC_SLNO)
                     Next
                     WriteBillLines(con, tran, disbillDto, roomRent, allServices)
-                    tran.Commit()
-                End Using
-                Return disbillDto.DMC_SLNO
-            Catch ex As Exception
-                LogError(ex)
-                Return ""
-            End Try
+                    Return True
+                End Function), disbillDto.DMC_SLNO, "")
         End Function
 
         ''' <summary>
