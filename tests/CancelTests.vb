@@ -12,14 +12,13 @@ Public Class CancelTests
 
     ' Takes the saved bills, their log and the accounts postings off the seeded data.
     Private Shared Sub Reset()
-        Db.Scalar("DELETE FROM tracelock; DELETE FROM applog; DELETE FROM accountpost; DELETE FROM disbilladvance; DELETE FROM dischargebilldetl; DELETE FROM dischargeroomdetl; " &
-                  "DELETE FROM dischargeroom; DELETE FROM dischargebill; UPDATE ipcharge SET dmc_slno = NULL; UPDATE billmaster SET dmc_slno = NULL; " &
-                  "UPDATE surgery SET dmc_slno = NULL")
+        Db.Scalar("DELETE FROM applog; DELETE FROM accountpost")
+        Db.RemoveBills()
     End Sub
 
     ' Saves PT0001's bill as ADMIN, then opens it in the user's page as the search does.
     Private Shared Function OpenSavedBill(ByVal client As PageClient, ByVal user As String) As String
-        client.PostBack(client.LoadPatient("ADMIN", "PT0001"), New Dictionary(Of String, String) From {{"__EVENTTARGET", "BtnTempsave"}})
+        client.Click(client.LoadPatient("ADMIN", "PT0001"), "BtnTempsave")
         Return client.PostBack(client.SignIn(user), New Dictionary(Of String, String) From {
             {"__EVENTTARGET", "txtptIDserver"}, {"txtPatientID", "PT0001"}, {"hidmode", "E"}, {"hddmcslnoforprint", Db.Scalar("SELECT dmc_slno FROM dischargebill")},
             {"hidsrchbmno", Db.Scalar("SELECT dm_no FROM dischargebill")}, {"hidAdmit", "01/03/2024 10:00:00 AM"}, {"hidDischarge", "05/03/2024 09:00:00 AM"}})

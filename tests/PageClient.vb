@@ -62,6 +62,11 @@ Public Class PageClient
         Return Send(PagePath & "/" & name, json:=json)
     End Function
 
+    ' Clicks a server button of the page: posts the form back for it.
+    Public Function Click(ByVal html As String, ByVal target As String) As String
+        Return PostBack(html, New Dictionary(Of String, String) From {{"__EVENTTARGET", target}, {"__EVENTARGUMENT", ""}})
+    End Function
+
     ' Signs in and loads a patient into a new bill, as entering the number in the page does.
     Public Function LoadPatient(ByVal user As String, ByVal number As String) As String
         Dim html As String = SignIn(user)
@@ -108,4 +113,10 @@ Public Class Db
             Return cmd.ExecuteScalar()
         End Using
     End Function
+
+    ' Takes every saved discharge bill, with its lines, room lines, advances and locks, off the seeded admissions.
+    Public Shared Sub RemoveBills()
+        Scalar("DELETE FROM tracelock; DELETE FROM disbilladvance; DELETE FROM dischargebilldetl; DELETE FROM dischargeroomdetl; DELETE FROM dischargeroom; " &
+               "DELETE FROM dischargebill; UPDATE ipcharge SET dmc_slno = NULL; UPDATE billmaster SET dmc_slno = NULL; UPDATE surgery SET dmc_slno = NULL")
+    End Sub
 End Class

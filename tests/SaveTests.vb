@@ -2,8 +2,6 @@
 Public Class SaveTests
     Implements IDisposable
 
-    Private Shared ReadOnly SaveButton As New Dictionary(Of String, String) From {{"__EVENTTARGET", "BtnTempsave"}, {"__EVENTARGUMENT", ""}}
-
     Public Sub New()
         Reset()
     End Sub
@@ -14,16 +12,15 @@ Public Class SaveTests
 
     ' Takes the saved bills off the seeded admissions and undoes the discount the update test gives.
     Private Shared Sub Reset()
-        Db.Scalar("DELETE FROM tracelock; DELETE FROM disbilladvance; DELETE FROM dischargebilldetl; DELETE FROM dischargeroomdetl; " &
-                  "DELETE FROM dischargeroom; DELETE FROM dischargebill; UPDATE ipcharge SET dmc_slno = NULL; UPDATE billmaster SET dmc_slno = NULL; " &
-                  "UPDATE surgery SET dmc_slno = NULL; UPDATE roomrentdetl SET rdn_discountper = 0 WHERE rm_slno = 1")
+        Db.RemoveBills()
+        Db.Scalar("UPDATE roomrentdetl SET rdn_discountper = 0 WHERE rm_slno = 1")
     End Sub
 
     <Fact>
     Public Sub SaveStoresTheBillAsShownAndPromptsWithItsNumber()
         Dim client As New PageClient()
         Dim loaded As String = client.LoadPatient("ADMIN", "PT0001")
-        Dim html As String = client.PostBack(loaded, SaveButton)
+        Dim html As String = client.Click(loaded, "BtnTempsave")
         Dim dmno As String = Db.Scalar("SELECT dm_no FROM dischargebill WHERE ip_no = 'IP0001'")
         Assert.Matches("^\d{6}$", dmno)
         Assert.Contains("Saved successfully. Bill #:" & dmno & " .Do you want to print?", html)
@@ -42,7 +39,7 @@ Public Class SaveTests
     Public Sub SecondBillOfTheAdmissionIsRefused()
         Dim client As New PageClient()
         Dim loaded As String = client.LoadPatient("ADMIN", "PT0001")
-        client.PostBack(loaded, SaveButton)
+        client.Click(loaded, "BtnTempsave")
         Assert.Contains("ShowError('Warning','Patient already billed')", client.LoadPatient("ADMIN", "PT0001"))
         ' The page method CheckBilled answers for the billed admission and for one not billed.
         Assert.Equal("{""d"":""Y""} {""d"":""N""}", client.PageMethod("CheckBilled", "{""ptno"":""PT0001"",""ipno"":""IP0001""}") & " " &
@@ -52,7 +49,7 @@ Public Class SaveTests
     <Fact>
     Public Sub OpenedBillSavedAfterADiscountIsUpdated()
         Dim client As New PageClient()
-        client.PostBack(client.LoadPatient("ADMIN", "PT0001"), SaveButton)
+        client.Click(client.LoadPatient("ADMIN", "PT0001"), "BtnTempsave")
         Dim slno As String = Db.Scalar("SELECT dmc_slno FROM dischargebill")
         Dim dmno As String = Db.Scalar("SELECT dm_no FROM dischargebill")
         ' 10 % off the room rent (as the rent correction writes it), then the bill is opened with the fields the search sets and saved.
@@ -61,7 +58,7 @@ Public Class SaveTests
             {"__EVENTTARGET", "txtptIDserver"}, {"txtPatientID", "PT0001"}, {"hidmode", "E"}, {"hddmcslnoforprint", slno}, {"hidsrchbmno", dmno},
             {"hidAdmit", "01/03/2024 10:00:00 AM"}, {"hidDischarge", "05/03/2024 09:00:00 AM"}})
         Assert.Equal("8700", PageClient.Value(opened, "txtnetamount"))
-        Assert.Contains("Updated successfully.", client.PostBack(opened, SaveButton))
+        Assert.Contains("Updated successfully.", client.Click(opened, "BtnTempsave"))
         Assert.Equal(dmno & " 8700.00 500.00 400.00", Db.Scalar("SELECT dm_no || ' ' || dmn_netamt || ' ' || dmn_discount || ' ' || " &
                                                                 "(SELECT drn_discount FROM dischargeroom) FROM dischargebill"))
         Assert.Equal(7L, Db.Scalar("SELECT COUNT(*) FROM dischargebilldetl"))

@@ -2,8 +2,6 @@
 Public Class SearchTests
     Implements IDisposable
 
-    Private Shared ReadOnly SaveButton As New Dictionary(Of String, String) From {{"__EVENTTARGET", "BtnTempsave"}, {"__EVENTARGUMENT", ""}}
-
     Public Sub New()
         Reset()
     End Sub
@@ -14,14 +12,13 @@ Public Class SearchTests
 
     ' Takes the saved bills and the charge added after billing off the seeded admissions.
     Private Shared Sub Reset()
-        Db.Scalar("DELETE FROM tracelock; DELETE FROM ipcharge WHERE chc_desc = 'Added after billing'; DELETE FROM disbilladvance; " &
-                  "DELETE FROM dischargebilldetl; DELETE FROM dischargeroomdetl; DELETE FROM dischargeroom; DELETE FROM dischargebill; " &
-                  "UPDATE ipcharge SET dmc_slno = NULL; UPDATE billmaster SET dmc_slno = NULL; UPDATE surgery SET dmc_slno = NULL")
+        Db.Scalar("DELETE FROM ipcharge WHERE chc_desc = 'Added after billing'")
+        Db.RemoveBills()
     End Sub
 
     ' Saves the patient's bill through the page as a user does.
     Private Shared Sub SaveBill(ByVal client As PageClient, ByVal patient As String)
-        client.PostBack(client.LoadPatient("ADMIN", patient), SaveButton)
+        client.Click(client.LoadPatient("ADMIN", patient), "BtnTempsave")
     End Sub
 
     ' The number of the admission's bill.
@@ -105,7 +102,7 @@ Public Class SearchTests
         Dim reloaded As String = client.PostBack(client.SignIn("ADMIN"), New Dictionary(Of String, String) From {{"__EVENTTARGET", "txtptIDserver"},
             {"txtPatientID", "PT0001"}, {"hidmode", "E"}, {"hddmcslnoforprint", Db.Scalar("SELECT dmc_slno FROM dischargebill")}, {"hidsrchbmno", BillNo("IP0001")},
             {"hidAdmit", "01/03/2024 10:00:00 AM"}, {"hidDischarge", "05/03/2024 09:00:00 AM"}})
-        Assert.Contains("Updated successfully.", client.PostBack(reloaded, SaveButton))
+        Assert.Contains("Updated successfully.", client.Click(reloaded, "BtnTempsave"))
         Assert.Empty(PageClient.Column(client.PostBack(client.SignIn("ADMIN"), modified), "rptModifiedBills", "srchdisnohidden"))
     End Sub
 
