@@ -317,6 +317,7 @@ CREATE TABLE ipcharge (
     chc_scheme char(1) NOT NULL DEFAULT 'N',
     chn_taxch numeric(12,2) NOT NULL DEFAULT 0,
     chn_taxcr numeric(12,2) NOT NULL DEFAULT 0,
+    chn_taxsplitper numeric(6,2) NOT NULL DEFAULT 0,      -- percent of the tax in its first split part
     pk_code varchar(10),
     dmc_slno varchar(20),                             -- the discharge bill that holds it
     chc_cancel char(1) NOT NULL DEFAULT 'N'
@@ -346,6 +347,7 @@ CREATE TABLE billmaster (
     bmn_taxcr numeric(12,2) NOT NULL DEFAULT 0,
     bmn_cessch numeric(12,2) NOT NULL DEFAULT 0,
     bmn_cesscr numeric(12,2) NOT NULL DEFAULT 0,
+    bmn_taxsplitper numeric(6,2) NOT NULL DEFAULT 0,      -- percent of the tax in its first split part
     bmc_recedited char(1) NOT NULL DEFAULT 'N',
     pk_code varchar(10),
     dmc_slno varchar(20),
@@ -409,6 +411,7 @@ CREATE TABLE surgery (
     srn_therscheme char(1) NOT NULL DEFAULT 'N',
     srn_theattaxch numeric(12,2) NOT NULL DEFAULT 0,
     srn_theattaxcr numeric(12,2) NOT NULL DEFAULT 0,
+    srn_taxsplitper numeric(6,2) NOT NULL DEFAULT 0,      -- percent of the tax in its first split part
     pk_code varchar(10),
     dmc_slno varchar(20),
     src_cancel char(1) NOT NULL DEFAULT 'N'
@@ -429,6 +432,7 @@ CREATE TABLE surgeryitem (
     sic_scheme char(1) NOT NULL DEFAULT 'N',
     sin_taxch numeric(12,2) NOT NULL DEFAULT 0,
     sin_taxcr numeric(12,2) NOT NULL DEFAULT 0,
+    sin_taxsplitper numeric(6,2) NOT NULL DEFAULT 0,      -- percent of the tax in its first split part
     pk_code varchar(10)
 );
 

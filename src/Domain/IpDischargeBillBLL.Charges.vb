@@ -2,8 +2,15 @@ Namespace Cylaza.Mediware.CAS.Domain
 
     Partial Public Class IpDischargeBillBLL
 
-        ' The line tables store no split of their tax, so the split columns the page reads come back as 0.
-        Private Const NoTaxSplits As String = "0 AS split1ch, 0 AS split2ch, 0 AS split1cr, 0 AS split2cr"
+        ''' <summary>
+        ''' The two parts of a line's patient (ch) and credit (cr) tax, as the room lines split theirs: split1 is percent per of the tax, split2
+        ''' the rest (SQL expressions in, columns prefix & split1ch … out).
+        ''' </summary>
+        Private Shared Function TaxSplits(ByVal taxch As String, ByVal taxcr As String, ByVal per As String, Optional ByVal prefix As String = "") As String
+            Dim part1 As String = "ROUND({0} * " & per & " / 100, 2)"
+            Return String.Format(part1 & " AS {1}split1ch, {0} - " & part1 & " AS {1}split2ch, ", taxch, prefix) &
+                String.Format(part1 & " AS {1}split1cr, {0} - " & part1 & " AS {1}split2cr", taxcr, prefix)
+        End Function
 
         ' Totals of the live returns (refunds) of bill b, as r; all 0 when it has none.
         Private Const BillReturns As String = " CROSS JOIN LATERAL (SELECT COALESCE(SUM(rfn_groamt), 0) AS gro, COALESCE(SUM(rfn_disamt), 0) AS dis, " &
@@ -22,7 +29,8 @@ Namespace Cylaza.Mediware.CAS.Domain
                 "ROUND(SUM(x.refundptpay), 2) AS refundptpay, ROUND(SUM(x.copayment), 2) AS copayment, ROUND(SUM(x.noninsurd), 2) AS noninsurd, " &
                 "ROUND(SUM(CASE x.scheme WHEN 'Y' THEN x.taxch ELSE 0 END), 2) AS taxinsch, ROUND(SUM(CASE x.scheme WHEN 'Y' THEN 0 ELSE x.taxch END), 2) AS taxnoninsch, " &
                 "ROUND(SUM(CASE x.scheme WHEN 'Y' THEN x.taxcr ELSE 0 END), 2) AS taxinscr, ROUND(SUM(CASE x.scheme WHEN 'Y' THEN 0 ELSE x.taxcr END), 2) AS taxnoninscr, " &
-                NoTaxSplits & " FROM (SELECT COALESCE(b.pk_code, '') AS pk_code, p.pcc_desc AS pccdesc, d.pc_code, d.pd_slno, d.pdc_scheme AS scheme, " &
+                TaxSplits("ROUND(SUM(x.taxch), 2)", "ROUND(SUM(x.taxcr), 2)", "MAX(x.taxsplitper)") &
+                " FROM (SELECT COALESCE(b.pk_code, '') AS pk_code, p.pcc_desc AS pccdesc, d.pc_code, d.pd_slno, d.pdc_scheme AS scheme, b.bmn_taxsplitper AS taxsplitper, " &
                 "d.pdn_qty * d.pdn_rate - r.gro * s.f AS gross, d.pdn_disamt - r.dis * s.f AS discount, d.pdn_netamt - r.net * s.f AS netamount, " &
                 "(b.bmn_taxch - r.taxch) * s.f AS taxch, (b.bmn_taxcr - r.taxcr) * s.f AS taxcr, " &
                 "CASE d.pdc_scheme WHEN 'Y' THEN d.pdn_copayment ELSE d.pdn_netamt END AS ptpay, r.ptpay * s.f AS refundptpay, " &
@@ -44,9 +52,9 @@ Namespace Cylaza.Mediware.CAS.Domain
         ''' <summary>The surgeries open for the bill: operation and theatre charges of each.</summary>
         Public Function GET_patsurgDATA(ByVal ipno As String, ByVal dmcslno As String) As DataTable
             Return Query("SELECT s.sr_slno, s.pk_code, s.srn_operation, s.srn_operdis, s.srn_opercopayamt, s.srn_operdisper, s.srn_operscheme, " &
-                "s.srn_opertaxch AS opertaxch, s.srn_opertaxcr AS opertaxcr, 0 AS opersplit1ch, 0 AS opersplit2ch, 0 AS opersplit1cr, 0 AS opersplit2cr, " &
+                "s.srn_opertaxch AS opertaxch, s.srn_opertaxcr AS opertaxcr, " & TaxSplits("s.srn_opertaxch", "s.srn_opertaxcr", "s.srn_taxsplitper", "oper") & ", " &
                 "s.srn_theater, s.srn_theardis, s.srn_thercopayamt, s.srn_theardisper, s.srn_therscheme, s.srn_theattaxch AS theattaxch, " &
-                "s.srn_theattaxcr AS theattaxcr, 0 AS theatsplit1ch, 0 AS theatsplit2ch, 0 AS theatsplit1cr, 0 AS theatsplit2cr FROM surgery s " &
+                "s.srn_theattaxcr AS theattaxcr, " & TaxSplits("s.srn_theattaxch", "s.srn_theattaxcr", "s.srn_taxsplitper", "theat") & " FROM surgery s " &
                 "WHERE s.ip_no = @p0 AND s.src_cancel <> 'Y' AND (s.dmc_slno IS NULL OR s.dmc_slno = NULLIF(TRIM(@p1), '')) ORDER BY s.srd_date, s.sr_slno", ipno, dmcslno)
         End Function
 
@@ -74,7 +82,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                 "r.ptpay AS retptpay, r.taxch AS rettaxch, r.cessch AS retcessch, r.taxcr AS rettaxcr, r.cesscr AS retcesscr, " &
                 "i.ins * b.bmn_taxch AS taxinsch, (1 - i.ins) * b.bmn_taxch AS taxnoninsch, i.ins * b.bmn_taxcr AS taxinscr, (1 - i.ins) * b.bmn_taxcr AS taxnoninscr, " &
                 "i.ins * r.taxch AS rettaxinsch, (1 - i.ins) * r.taxch AS rettaxnoninsch, i.ins * r.taxcr AS rettaxinscr, (1 - i.ins) * r.taxcr AS rettaxnoninscr, " &
-                NoTaxSplits & ", 0 AS retsplit1ch, 0 AS retsplit2ch, 0 AS retsplit1cr, 0 AS retsplit2cr FROM billmaster b" & BillReturns &
+                TaxSplits("b.bmn_taxch", "b.bmn_taxcr", "b.bmn_taxsplitper") & ", " & TaxSplits("r.taxch", "r.taxcr", "b.bmn_taxsplitper", "ret") & " FROM billmaster b" & BillReturns &
                 "CROSS JOIN LATERAL (SELECT CASE WHEN b.bmn_credit <> 0 THEN 1 ELSE 0 END AS ins) i " &
                 "WHERE b.ip_no = @p0 AND b.bmc_type = 'PHY' AND b.bmc_cancel <> 'Y' AND (b.dmc_slno IS NULL OR b.dmc_slno = NULLIF(TRIM(@p1), '')) " &
                 "ORDER BY b.bmd_date, b.bmc_slno", ipno, dmcslno)
@@ -127,7 +135,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                 "c.chn_gross - c.chn_discount AS netamount, c.chn_taxch AS taxch, c.chn_taxcr AS taxcr, c.chn_ptpay AS ptpay, c.chn_copay AS copay, " &
                 "c.chn_noninsured AS noninsurd, CASE c.chc_scheme WHEN 'Y' THEN c.chn_taxch ELSE 0 END AS taxinsch, " &
                 "CASE c.chc_scheme WHEN 'Y' THEN 0 ELSE c.chn_taxch END AS taxnoninsch, CASE c.chc_scheme WHEN 'Y' THEN c.chn_taxcr ELSE 0 END AS taxinscr, " &
-                "CASE c.chc_scheme WHEN 'Y' THEN 0 ELSE c.chn_taxcr END AS taxnoninscr, " & NoTaxSplits &
+                "CASE c.chc_scheme WHEN 'Y' THEN 0 ELSE c.chn_taxcr END AS taxnoninscr, " & TaxSplits("c.chn_taxch", "c.chn_taxcr", "c.chn_taxsplitper") &
                 " FROM ipcharge c LEFT JOIN proccategory p ON p.pc_code = c.pc_code " &
                 "WHERE c.ip_no = @p0 AND c.chc_type = @p2 AND c.chc_cancel <> 'Y' AND (c.dmc_slno IS NULL OR c.dmc_slno = NULLIF(TRIM(@p1), '')) " &
                 "ORDER BY c.ch_slno", ipno, dmcslno, chctype)
@@ -137,7 +145,7 @@ Namespace Cylaza.Mediware.CAS.Domain
         Private Function GetSurgeryItems(ByVal sictype As String, ByVal ipno As String, ByVal dmcslno As String) As DataTable
             Return Query("SELECT COALESCE(i.pk_code, s.pk_code) AS pk_code, p.pcc_desc, i.pc_code, i.sr_slno, i.sin_qty AS srn_qty, i.sin_rate AS srn_rate, " &
                 "i.sin_amount AS srn_amount, i.sin_amount - i.sin_discount AS pdn_amount, i.sin_discount AS srn_discount, i.sin_copayment AS rpn_copayment, " &
-                "i.sic_scheme AS rpc_scheme, i.sin_taxch AS taxch, i.sin_taxcr AS taxcr, " & NoTaxSplits &
+                "i.sic_scheme AS rpc_scheme, i.sin_taxch AS taxch, i.sin_taxcr AS taxcr, " & TaxSplits("i.sin_taxch", "i.sin_taxcr", "i.sin_taxsplitper") &
                 " FROM surgeryitem i JOIN surgery s ON s.sr_slno = i.sr_slno LEFT JOIN proccategory p ON p.pc_code = i.pc_code " &
                 "WHERE s.ip_no = @p0 AND i.sic_type = @p2 AND s.src_cancel <> 'Y' AND (s.dmc_slno IS NULL OR s.dmc_slno = NULLIF(TRIM(@p1), '')) " &
                 "ORDER BY i.si_slno", ipno, dmcslno, sictype)
