@@ -30,6 +30,14 @@ Namespace Cylaza.Mediware.CAS.Domain
             End Try
         End Function
 
+        ''' <summary>
+        ''' The condition on the line alias for the bill in parameter @p(param): a new bill ("") takes the lines on no bill yet,
+        ''' a saved one its own lines and those added since.
+        ''' </summary>
+        Friend Function OpenForBill(ByVal lineAlias As String, ByVal param As Integer) As String
+            Return "(" & lineAlias & ".dmc_slno IS NULL OR " & lineAlias & ".dmc_slno = NULLIF(TRIM(@p" & param & "), ''))"
+        End Function
+
         ''' <summary>Runs work in one transaction, kept when work gives True; False (and the error logged) otherwise.</summary>
         Friend Function InTransaction(ByVal work As Func(Of NpgsqlConnection, NpgsqlTransaction, Boolean)) As Boolean
             Try

@@ -93,7 +93,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                 "m.dmn_salestaxch + m.dmn_salestaxcr + m.dmn_cessch + m.dmn_cesscr AS masttax, d.net AS detnet, d.ptpay AS detptpay, " &
                 "d.net - d.ptpay AS detcredit, d.tax AS dettax, k.pack AS detpack FROM (SELECT COALESCE(SUM(l.net), 0) AS net, " &
                 "COALESCE(SUM(l.ptpay), 0) AS ptpay, COALESCE(SUM(l.tax), 0) AS tax FROM " & BillLines &
-                "AND l.ip_no = @p1 AND (l.dmc_slno IS NULL OR l.dmc_slno = NULLIF(TRIM(@p0), '')) AND (COALESCE(l.pk_code, '') = '' " &
+                "AND l.ip_no = @p1 AND " & OpenForBill("l", 0) & " AND (COALESCE(l.pk_code, '') = '' " &
                 "OR NOT EXISTS (SELECT 1 FROM ippackage k WHERE k.ip_no = l.ip_no AND k.ipk_amount > 0))) d " &
                 "CROSS JOIN (SELECT COALESCE(SUM(ipk_amount), 0) AS pack FROM ippackage WHERE ip_no = @p1) k " &
                 "LEFT JOIN dischargebill m ON m.dmc_slno = @p0", dmcslno, ipno)

@@ -37,7 +37,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                 "d.pdn_copayment - r.copay * s.f AS copayment, CASE d.pdc_scheme WHEN 'Y' THEN 0 ELSE d.pdn_netamt END - r.nonins * s.f AS noninsurd " &
                 "FROM billmaster b JOIN billdetl d ON d.bmc_slno = b.bmc_slno LEFT JOIN proccategory p ON p.pc_code = d.pc_code" & BillReturns &
                 "CROSS JOIN LATERAL (SELECT CASE WHEN b.bmn_netamt = 0 THEN 0 ELSE d.pdn_netamt / b.bmn_netamt END AS f) s " &
-                "WHERE b.ip_no = @p0 AND b.bmc_type = 'LAB' AND b.bmc_cancel <> 'Y' AND (b.dmc_slno IS NULL OR b.dmc_slno = NULLIF(TRIM(@p1), ''))) x " &
+                "WHERE b.ip_no = @p0 AND b.bmc_type = 'LAB' AND b.bmc_cancel <> 'Y' AND " & OpenForBill("b", 1) & ") x " &
                 "GROUP BY x.pk_code, x.pc_code ORDER BY MIN(x.pd_slno)", ipno, dmcslno)
         End Function
 
@@ -55,7 +55,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                 "s.srn_opertaxch AS opertaxch, s.srn_opertaxcr AS opertaxcr, " & TaxSplits("s.srn_opertaxch", "s.srn_opertaxcr", "s.srn_taxsplitper", "oper") & ", " &
                 "s.srn_theater, s.srn_theardis, s.srn_thercopayamt, s.srn_theardisper, s.srn_therscheme, s.srn_theattaxch AS theattaxch, " &
                 "s.srn_theattaxcr AS theattaxcr, " & TaxSplits("s.srn_theattaxch", "s.srn_theattaxcr", "s.srn_taxsplitper", "theat") & " FROM surgery s " &
-                "WHERE s.ip_no = @p0 AND s.src_cancel <> 'Y' AND (s.dmc_slno IS NULL OR s.dmc_slno = NULLIF(TRIM(@p1), '')) ORDER BY s.srd_date, s.sr_slno", ipno, dmcslno)
+                "WHERE s.ip_no = @p0 AND s.src_cancel <> 'Y' AND " & OpenForBill("s", 1) & " ORDER BY s.srd_date, s.sr_slno", ipno, dmcslno)
         End Function
 
         ''' <summary>Pharmacy bills open for the bill (list of rptpharm): FINALPAY and BMN_CREDIT are after returns, FINALPAY with the patient's tax.</summary>
@@ -67,7 +67,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                 "r.net AS bmn_mretamtip, o.ouc_desc AS phc_name, u.usc_name AS username, b.cn_code AS pc_cntrcode, b.ou_code " &
                 "FROM billmaster b LEFT JOIN doctor d ON d.do_code = b.do_code LEFT JOIN outlet o ON o.ou_code = b.ou_code " &
                 "LEFT JOIN usermaster u ON u.us_code = b.us_code" & BillReturns &
-                "WHERE b.ip_no = @p0 AND b.bmc_type = 'PHY' AND b.bmc_cancel <> 'Y' AND (b.dmc_slno IS NULL OR b.dmc_slno = NULLIF(TRIM(@p1), '')) " &
+                "WHERE b.ip_no = @p0 AND b.bmc_type = 'PHY' AND b.bmc_cancel <> 'Y' AND " & OpenForBill("b", 1) & " " &
                 "ORDER BY b.bmd_date, b.bmc_slno", ipno, dmcslno)
         End Function
 
@@ -84,7 +84,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                 "i.ins * r.taxch AS rettaxinsch, (1 - i.ins) * r.taxch AS rettaxnoninsch, i.ins * r.taxcr AS rettaxinscr, (1 - i.ins) * r.taxcr AS rettaxnoninscr, " &
                 TaxSplits("b.bmn_taxch", "b.bmn_taxcr", "b.bmn_taxsplitper") & ", " & TaxSplits("r.taxch", "r.taxcr", "b.bmn_taxsplitper", "ret") & " FROM billmaster b" & BillReturns &
                 "CROSS JOIN LATERAL (SELECT CASE WHEN b.bmn_credit <> 0 THEN 1 ELSE 0 END AS ins) i " &
-                "WHERE b.ip_no = @p0 AND b.bmc_type = 'PHY' AND b.bmc_cancel <> 'Y' AND (b.dmc_slno IS NULL OR b.dmc_slno = NULLIF(TRIM(@p1), '')) " &
+                "WHERE b.ip_no = @p0 AND b.bmc_type = 'PHY' AND b.bmc_cancel <> 'Y' AND " & OpenForBill("b", 1) & " " &
                 "ORDER BY b.bmd_date, b.bmc_slno", ipno, dmcslno)
         End Function
 
@@ -112,7 +112,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                 "s.srn_operation - s.srn_operdis + s.srn_theater - s.srn_theardis AS amount, " &
                 "s.srn_opertaxch + s.srn_opertaxcr + s.srn_theattaxch + s.srn_theattaxcr AS tottax FROM surgery s " &
                 "WHERE s.ip_no = @p0 AND s.mh_code = @p1 AND s.srd_date::date <= @p2::date AND s.src_cancel <> 'Y' " &
-                "AND (s.dmc_slno IS NULL OR s.dmc_slno = NULLIF(TRIM(@p3), '')) ORDER BY s.srd_date, s.sr_slno", ipno, mhcode, dischargeDate, dmcslno)
+                "AND " & OpenForBill("s", 3) & " ORDER BY s.srd_date, s.sr_slno", ipno, mhcode, dischargeDate, dmcslno)
         End Function
 
         Public Function GetOtherSurgery(ByVal ipno As String, ByVal mhcode As String, ByVal srslno As String) As DataTable
@@ -137,7 +137,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                 "CASE c.chc_scheme WHEN 'Y' THEN 0 ELSE c.chn_taxch END AS taxnoninsch, CASE c.chc_scheme WHEN 'Y' THEN c.chn_taxcr ELSE 0 END AS taxinscr, " &
                 "CASE c.chc_scheme WHEN 'Y' THEN 0 ELSE c.chn_taxcr END AS taxnoninscr, " & TaxSplits("c.chn_taxch", "c.chn_taxcr", "c.chn_taxsplitper") &
                 " FROM ipcharge c LEFT JOIN proccategory p ON p.pc_code = c.pc_code " &
-                "WHERE c.ip_no = @p0 AND c.chc_type = @p2 AND c.chc_cancel <> 'Y' AND (c.dmc_slno IS NULL OR c.dmc_slno = NULLIF(TRIM(@p1), '')) " &
+                "WHERE c.ip_no = @p0 AND c.chc_type = @p2 AND c.chc_cancel <> 'Y' AND " & OpenForBill("c", 1) & " " &
                 "ORDER BY c.ch_slno", ipno, dmcslno, chctype)
         End Function
 
@@ -147,7 +147,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                 "i.sin_amount AS srn_amount, i.sin_amount - i.sin_discount AS pdn_amount, i.sin_discount AS srn_discount, i.sin_copayment AS rpn_copayment, " &
                 "i.sic_scheme AS rpc_scheme, i.sin_taxch AS taxch, i.sin_taxcr AS taxcr, " & TaxSplits("i.sin_taxch", "i.sin_taxcr", "i.sin_taxsplitper") &
                 " FROM surgeryitem i JOIN surgery s ON s.sr_slno = i.sr_slno LEFT JOIN proccategory p ON p.pc_code = i.pc_code " &
-                "WHERE s.ip_no = @p0 AND i.sic_type = @p2 AND s.src_cancel <> 'Y' AND (s.dmc_slno IS NULL OR s.dmc_slno = NULLIF(TRIM(@p1), '')) " &
+                "WHERE s.ip_no = @p0 AND i.sic_type = @p2 AND s.src_cancel <> 'Y' AND " & OpenForBill("s", 1) & " " &
                 "ORDER BY i.si_slno", ipno, dmcslno, sictype)
         End Function
 

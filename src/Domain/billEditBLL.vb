@@ -15,7 +15,7 @@ Namespace Cylaza.Mediware.CAS.Domain
         ''' <summary>The procedure (lab) bills open for the bill, dated up to the day of upto.</summary>
         Public Function GetBillEditLabData(ByVal ipno As String, ByVal upto As Date, ByVal dmcslno As String) As DataTable
             Return Query("SELECT b.bm_no, b.bmc_slno, b.dmc_slno, b.bmd_date FROM billmaster b WHERE b.ip_no = @p0 AND b.bmc_type = 'LAB' " &
-                "AND b.bmc_cancel <> 'Y' AND b.bmd_date::date <= @p1::date AND (b.dmc_slno IS NULL OR b.dmc_slno = NULLIF(TRIM(@p2), '')) " &
+                "AND b.bmc_cancel <> 'Y' AND b.bmd_date::date <= @p1::date AND " & OpenForBill("b", 2) & " " &
                 "ORDER BY b.bmd_date, b.bmc_slno", ipno, upto, dmcslno)
         End Function
 
@@ -33,7 +33,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                 "b.bmn_netamt, b.rpn_totcopayment, b.bmn_taxch AS taxch, b.bmn_taxcr AS taxcr, b.rpn_ptpayable, b.bmn_credit, o.ouc_desc, b.cn_code, " &
                 "b.ou_code, u.usc_name AS username FROM billmaster b LEFT JOIN outlet o ON o.ou_code = b.ou_code " &
                 "LEFT JOIN usermaster u ON u.us_code = b.us_code WHERE b.ip_no = @p0 AND b.bmc_type = 'LAB' AND b.bmc_cancel <> 'Y' " &
-                "AND (b.dmc_slno IS NULL OR b.dmc_slno = NULLIF(TRIM(@p1), '')) ORDER BY b.bmd_date, b.bmc_slno", ipno, dmcslno)
+                "AND " & OpenForBill("b", 1) & " ORDER BY b.bmd_date, b.bmc_slno", ipno, dmcslno)
         End Function
 
         ''' <summary>
