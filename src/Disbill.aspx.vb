@@ -180,6 +180,8 @@ Partial Class IP_DischargeBilling
 
     Protected Sub btDeleteBill_ServerClick(sender As Object, e As EventArgs) Handles btDeleteBill.ServerClick
         Try
+            ' Only a bill opened on the page (edit mode) is cancelled; after a save or New, hddmcslnoforprint still holds the last bill.
+            If hidmode.Value <> "E" Then Exit Sub
             EditDelRights()
             If Not CheckOnDeleteOrEdit("delete", hidDetmodified.Value) Then
                 Exit Sub

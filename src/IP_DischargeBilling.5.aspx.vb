@@ -745,6 +745,8 @@ Partial Class IP_DischargeBilling
 
                 txtremarks.Focus()
                 hidmode.Value = "E"
+                ' The opened bill's patient counts as loaded, as after txtptIDserver_Click, so Save takes it.
+                hidpatno.Value = txtPatientID.Value
 
                 _genFun.RunScript(Me, "$('#btnAttach').show();", False)
 

@@ -156,6 +156,8 @@ Partial Class IP_DischargeBilling
                 RunScript("$('#divconfirmation').text('Some package amount exceeds the package limit..'); ShowPackageDialog();", False)
                 Exit Sub
             End If
+            ' The discount authority picked in the list goes with the bill, on save and on update.
+            hiddacode.Value = Cmbdiscount.Value
             If hidmode.Value = "E" Then
                 CheckDetailMaster("U")
                 If hidChanged.Value = "0" Then

@@ -41,6 +41,14 @@ Public Class CancelTests
     End Sub
 
     <Fact>
+    Public Sub DeleteWithNoBillOpenCancelsNothing()
+        Dim client As New PageClient()
+        Dim cleared As String = client.PostBack(client.Click(client.LoadPatient("ADMIN", "PT0001"), "BtnTempsave"), New Dictionary(Of String, String) From {{"__EVENTTARGET", "Btnew"}, {"hidmode", ""}})
+        client.PostBack(cleared, New Dictionary(Of String, String) From {{"__EVENTTARGET", "btDeleteBill"}, {"hfreason", "Wrong patient"}})
+        Assert.Equal("N", Db.Scalar("SELECT dmc_cancel FROM dischargebill"))
+    End Sub
+
+    <Fact>
     Public Sub UserWithoutDeleteRightHasTheDeleteButtonDisabled()
         Assert.Contains("$('#btndelete').css('pointer-events', 'none')", OpenSavedBill(New PageClient(), "CLERK"))
     End Sub

@@ -36,6 +36,13 @@ Public Class SaveTests
     End Sub
 
     <Fact>
+    Public Sub DiscountAuthorityPickedInTheListIsStored()
+        Dim client As New PageClient()
+        client.PostBack(client.LoadPatient("ADMIN", "PT0001"), New Dictionary(Of String, String) From {{"__EVENTTARGET", "BtnTempsave"}, {"Cmbdiscount", "DA01"}})
+        Assert.Equal("DA01", Db.Scalar("SELECT dmc_dacode FROM dischargebill"))
+    End Sub
+
+    <Fact>
     Public Sub SecondBillOfTheAdmissionIsRefused()
         Dim client As New PageClient()
         Dim loaded As String = client.LoadPatient("ADMIN", "PT0001")

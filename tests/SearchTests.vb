@@ -75,6 +75,17 @@ Public Class SearchTests
     End Sub
 
     <Fact>
+    Public Sub ChosenBillIsUpdatedInPlaceWithItsRemarkAndAuthority()
+        Dim client As New PageClient()
+        SaveBill(client, "PT0001")
+        Dim bill As String = Db.Scalar("SELECT dmc_slno || ' ' || dm_no FROM dischargebill")
+        Dim html As String = client.PostBack(OpenBill(client, "PT0001", "IP0001"), New Dictionary(Of String, String) From {
+            {"__EVENTTARGET", "BtnTempsave"}, {"txtremarks", "Changed"}, {"Cmbdiscount", "DA02"}})
+        Assert.Contains("Updated successfully.", html)
+        Assert.Equal(bill & " Changed DA02 1", Db.Scalar("SELECT dmc_slno || ' ' || dm_no || ' ' || dmc_desc || ' ' || dmc_dacode || ' ' || COUNT(*) OVER () FROM dischargebill"))
+    End Sub
+
+    <Fact>
     Public Sub CancelledBillOpensForViewingOnly()
         Dim client As New PageClient()
         SaveBill(client, "PT0001")
