@@ -14,7 +14,7 @@ Partial Public Class IP_DischargeBilling
     Protected Sub ButRoomLoad_ServerClick(sender As Object, e As EventArgs) Handles ButRoomLoad.ServerClick
         Try
 
-            Dim StrCheck As String
+            Dim StrCheck As String = "0"
             If rptPtRoomSearch.Items.Count > 0 Then
                 For i As Integer = 0 To rptPtRoomSearch.Items.Count - 1
                     ' Val reads blank or non-numeric text as 0, so a blank days box and a zero

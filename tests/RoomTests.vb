@@ -94,4 +94,14 @@ Public Class RoomTests
         Assert.Equal("4100", PageClient.Value(html, "txtptpay"))
     End Sub
 
+    <Fact>
+    Public Sub ReopenedRoomRentComputesTheStaysAgainFromTheCorrectedRate()
+        Dim html As String = Post(Client.LoadPatient("ADMIN", "PT0002"), "btnRentCorr", PrivateStay)
+        html = Post(html, "btnRoomRent", PrivateStay, "rptRoomRentDetl$ctl01$hidRate", "2500", "rptRoomRentDetl$ctl01$txtRate", "2500")
+        ' Closed (the chosen stay dropped) and opened again: 3 days of 2500 and nursing 400.
+        html = Post(html, "ButRoomLoad", PrivateStay.ToDictionary(Function(f) f.Key, Function(f) ""))
+        Assert.Equal("2,900.00", PageClient.Column(html, "rptPtRoomSearch", "lblRent")(1))
+        Assert.Equal("8,700.00", PageClient.Column(html, "rptPtRoomSearch", "txtTotalNet")(1))
+    End Sub
+
 End Class
