@@ -29,6 +29,7 @@ Partial Class IP_DischargeBilling
             ' then. Later postbacks for the same patient keep what the user has entered.
             If hidpatno.Value.Trim <> txtPatientID.Value.Trim Then 'Não adicionado porque vai sobrepor qualquer preenchimento do formulario em modo de criação qalquer alteração do numero do paciente
                 clearcontrols("E")
+                hfEditRoomFlag.Value = "1"
             End If
 
             Dim blnRecalcReq As Boolean = False

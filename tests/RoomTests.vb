@@ -104,4 +104,18 @@ Public Class RoomTests
         Assert.Equal("8,700.00", PageClient.Column(html, "rptPtRoomSearch", "txtTotalNet")(1))
     End Sub
 
+    <Fact>
+    Public Sub AnotherPatientEnteredGetsItsOwnStaysAndRoomLines()
+        Dim html As String = Post(Client.LoadPatient("ADMIN", "PT0002"), "btnRentCorr", PrivateStay, "hfDays", "4")
+        html = Post(html, "btnRoomRent", PrivateStay, "hfDays", "4")
+        ' The dialog closed (the chosen stay dropped), the page loading the same patient again keeps the corrected days.
+        Dim closed As Dictionary(Of String, String) = PrivateStay.ToDictionary(Function(f) f.Key, Function(f) "")
+        html = Post(html, "txtptIDserver", closed)
+        Assert.Equal({"2", "4.00"}, PageClient.Column(html, "rptPtRoomSearch", "lblDays"))
+        html = Post(html, "txtptIDserver", closed, "txtPatientID", "PT0001")
+        Assert.Equal({"4"}, PageClient.Column(html, "rptPtRoomSearch", "lblDays"))
+        Assert.Equal({"4000", "800"}, PageClient.Column(html, "rptcrdetails", "tblGRAMNT").Skip(5))
+        Assert.Equal("9100", PageClient.Value(html, "txtnetamount"))
+    End Sub
+
 End Class
