@@ -46,6 +46,10 @@ Partial Class IP_DischargeBilling
             cmbtype.Enabled = True
         End If
     End Sub
+    ' Mono marks a disabled list only with the class aspNetDisabled; the disabled attribute locks it in the browser.
+    Protected Sub cmbtype_PreRender(ByVal sender As Object, ByVal e As EventArgs) Handles cmbtype.PreRender
+        If cmbtype.Enabled Then cmbtype.Attributes.Remove("disabled") Else cmbtype.Attributes("disabled") = "disabled"
+    End Sub
     Private Sub GetRoomRentDetailsOnEdit()
         Try
             Dim ds As DataTable

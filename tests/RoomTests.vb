@@ -118,4 +118,12 @@ Public Class RoomTests
         Assert.Equal("9100", PageClient.Value(html, "txtnetamount"))
     End Sub
 
+    <Fact>
+    Public Sub PaymentTypeOfAnInsuredPatientIsRenderedDisabled()
+        Dim html As String = Client.LoadPatient("ADMIN", "PT0002")
+        Assert.Contains(" disabled=""disabled""", PageClient.Tag(html, "cmbtype"))
+        html = Post(html, "txtptIDserver", Nothing, "txtPatientID", "PT0001")
+        Assert.DoesNotContain(" disabled", PageClient.Tag(html, "cmbtype"))
+    End Sub
+
 End Class
