@@ -360,7 +360,7 @@ Partial Class IP_DischargeBilling
                         ' example, "A" and "B" give "A,B", and "A" with an empty part gives "A".
                         txtaddress.Value = ipadmissDT.Rows(0)("PTC_LOADD1").ToString + IIf(ipadmissDT.Rows(0)("PTC_LOADD2").ToString = "", "", "," + ipadmissDT.Rows(0)("PTC_LOADD2").ToString)
                         txtaddress2.Value = ipadmissDT.Rows(0)("PTC_LOADD3").ToString + IIf(ipadmissDT.Rows(0)("PTC_LOADD4").ToString = "", "", "," + ipadmissDT.Rows(0)("PTC_LOADD4").ToString)
-                        If hidpatno.Value.Trim <> txtPatientID.Value.Trim Then
+                        If hidpatno.Value.Trim <> txtPatientID.Value.Trim Or hdinsslno.Value <> ipadmissDT.Rows(0)("INS_SLNO").ToString Then
                             cmbclient.Value = ipadmissDT.Rows(0)("cu_code").ToString
                         End If
                         txtcardno.Value = ipadmissDT.Rows(0)("IP_CARDNO").ToString

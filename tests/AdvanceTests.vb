@@ -79,6 +79,20 @@ Public Class AdvanceTests
     End Sub
 
     <Fact>
+    Public Sub ChangeInsMakesTheNewInsurancesCustomerTheClientTheBillIsSavedWith()
+        Dim client As New PageClient
+        Dim html As String = client.LoadPatient("ADMIN", "PT0603")
+        Dim param As String = "{""ipno"":""IP0603"",""ptno"":""PT0603"",""mhcode"":""MH01"",""sccode"":"""",""insslno"":"""
+        CallPageMethod(client, "ChangeIns", param & "602""}")
+        client.Click(Reload(client, html), "BtnTempsave")
+        Dim saved As Object = Db.Scalar("SELECT cu_code FROM dischargebill WHERE ip_no = 'IP0603'")
+        Db.RemoveBills()
+        CallPageMethod(client, "ChangeIns", param & "601""}")
+        ' Star Medicover's customer, not National Health Assurance's (CU04).
+        Assert.Equal("CU06", saved)
+    End Sub
+
+    <Fact>
     Public Sub CoveredAllProceduresLeavesThePatientTheCoPayment()
         Dim client As New PageClient
         Dim html As String = client.LoadPatient("ADMIN", "PT0603")
