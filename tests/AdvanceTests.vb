@@ -104,4 +104,13 @@ Public Class AdvanceTests
         Db.Scalar("UPDATE ipcharge SET chc_scheme = 'N', chn_copay = 0, chn_ptpay = 800, chn_noninsured = 800 WHERE ip_no = 'IP0603' AND pc_code = 'SPNU'")
     End Sub
 
+    <Fact>
+    Public Sub CoveredAllProceduresLeavesAnAdmissionWithoutInsuranceAlone()
+        Dim client As New PageClient
+        Dim html As String = client.LoadPatient("ADMIN", "PT0602")
+        ' The page then says "Nothing was changed."; the cash patient still pays physiotherapy and visits.
+        Assert.Equal("{""d"":false}", CallPageMethod(client, "CoveredAllProcedures", "{""ipno"":""IP0602""}"))
+        Assert.Equal({"1000", "900", "1000", "200"}, PageClient.Column(Reload(client, html), "rptcrdetails", "tblPTPAY"))
+    End Sub
+
 End Class

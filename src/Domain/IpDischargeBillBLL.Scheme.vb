@@ -28,9 +28,9 @@ Namespace Cylaza.Mediware.CAS.Domain
                 Nothing, ipno, ptno, mhcode, sccode, insslno)
         End Function
 
-        ''' <summary>Marks every open ward charge of the admission covered, the patient paying the admission's co-payment. False when it has none.</summary>
+        ''' <summary>Marks every open ward charge of an insured admission covered, the patient paying the admission's co-payment. False when it has none or no insurance.</summary>
         Public Function SaveCoveredAllProcedures(ByVal ipno As String) As Boolean
-            Return ChangeCharges(ipno, "UPDATE ipcharge c SET chc_scheme = 'Y' WHERE " & OpenCharges, Nothing, ipno)
+            Return ChangeCharges(ipno, "UPDATE ipcharge c SET chc_scheme = 'Y' FROM ipadmission ip WHERE ip.ip_no = c.ip_no AND ip.ins_slno IS NOT NULL AND " & OpenCharges, Nothing, ipno)
         End Function
 
         ''' <summary>
