@@ -79,6 +79,20 @@ Public Class AdvanceTests
     End Sub
 
     <Fact>
+    Public Sub ChangeInsMakesTheNewInsurancesCustomerTheClientTheBillIsSavedWith()
+        Dim client As New PageClient
+        Dim html As String = client.LoadPatient("ADMIN", "PT0603")
+        Dim param As String = "{""ipno"":""IP0603"",""ptno"":""PT0603"",""mhcode"":""MH01"",""sccode"":"""",""insslno"":"""
+        CallPageMethod(client, "ChangeIns", param & "602""}")
+        client.Click(Reload(client, html), "BtnTempsave")
+        Dim saved As Object = Db.Scalar("SELECT cu_code FROM dischargebill WHERE ip_no = 'IP0603'")
+        Db.RemoveBills()
+        CallPageMethod(client, "ChangeIns", param & "601""}")
+        ' Star Medicover's customer, not National Health Assurance's (CU04).
+        Assert.Equal("CU06", saved)
+    End Sub
+
+    <Fact>
     Public Sub CoveredAllProceduresLeavesThePatientTheCoPayment()
         Dim client As New PageClient
         Dim html As String = client.LoadPatient("ADMIN", "PT0603")
@@ -88,6 +102,15 @@ Public Class AdvanceTests
         Assert.Equal({"100", "80", "100", "20"}, PageClient.Column(html, "rptcrdetails", "tblPTPAY"))
         Assert.Equal("0", PageClient.Value(html, "txtnoninsured"))
         Db.Scalar("UPDATE ipcharge SET chc_scheme = 'N', chn_copay = 0, chn_ptpay = 800, chn_noninsured = 800 WHERE ip_no = 'IP0603' AND pc_code = 'SPNU'")
+    End Sub
+
+    <Fact>
+    Public Sub CoveredAllProceduresLeavesAnAdmissionWithoutInsuranceAlone()
+        Dim client As New PageClient
+        Dim html As String = client.LoadPatient("ADMIN", "PT0602")
+        ' The page then says "Nothing was changed."; the cash patient still pays physiotherapy and visits.
+        Assert.Equal("{""d"":false}", CallPageMethod(client, "CoveredAllProcedures", "{""ipno"":""IP0602""}"))
+        Assert.Equal({"1000", "900", "1000", "200"}, PageClient.Column(Reload(client, html), "rptcrdetails", "tblPTPAY"))
     End Sub
 
 End Class
