@@ -112,6 +112,7 @@ Partial Class IP_DischargeBilling
 
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & MethodInfo.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFun.RunScript(Me, "ShowError('Warning','Unable to calculate the surgery bill amount.');", False)
         End Try
     End Sub
 
@@ -142,6 +143,7 @@ Partial Class IP_DischargeBilling
 
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & MethodInfo.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            Throw
         End Try
     End Sub
 
@@ -172,6 +174,7 @@ Partial Class IP_DischargeBilling
 
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & MethodInfo.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            Throw
         End Try
     End Sub
 
@@ -223,6 +226,7 @@ Partial Class IP_DischargeBilling
 
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & MethodInfo.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFun.RunScript(Me, "ShowError('Warning','Unable to cancel the bill.');", False)
 
         End Try
     End Sub
@@ -373,7 +377,7 @@ Partial Class IP_DischargeBilling
                 End If
             End If
 
-            podate = dtcheckfapost.Rows(0)("POD_DATE").ToString()
+            podate = txtdate.Value
             _genFun.ConvertToDate(podate, againstcodate, "dd/MM/yyyy")
             _genFun.ConvertToDate(lbppoddate, compdate, "dd/MM/yyyy")
             If (lbppcflag = "IPP" And againstcodate <= compdate) Then
