@@ -18,11 +18,9 @@ Partial Public Class IP_DischargeBilling
             Dim dTable As New DataTable
             Dim _LabBillBll As New Cylaza.Mediware.CAS.Domain.IpDischargeBillBLL
             dTable = _LabBillBll.GetLabBillRefundDetailBuBillNo(hdBmcSlNo.Value)
-            ' With no refund rows the repeater is not rebound and keeps its earlier content.
-            If dTable.Rows.Count > 0 Then
-                rptBillRefund.DataSource = dTable
-                rptBillRefund.DataBind()
-            End If
+            ' Bound even with no refund rows, so the rows of an earlier bill are cleared.
+            rptBillRefund.DataSource = dTable
+            rptBillRefund.DataBind()
             ' Lab bills are rebound after the refund data so FormatLabDetail runs on the fresh
             ' markup.
             BindLabBill("")
