@@ -315,11 +315,13 @@ Partial Class IP_DischargeBilling
                 hidAdvance.Value = 0
 
                 txtptpay.Value = 0
+                hidptpay.Value = 0
                 txtcradv.Value = 0
                 txtcramnt.Value = 0
                 hidcramt.Value = 0
                 txtvatcess2.Value = 0
                 txtnetcramnt.Value = 0
+                hidnetcramt.Value = 0
 
             End If
 
