@@ -300,11 +300,15 @@ Partial Public Class IP_DischargeBilling
 
             Dim iResRoomDtls As Boolean
             iResRoomDtls = objdisbil.UpdateRoomRentDetl(lstRoomRentdetl, "T")
+            If Not iResRoomDtls Then
+                _genFun.RunScript(Me, "ShowError('Warning','Room rent tax details could not be saved.');", False)
+            End If
 
             GetRoomRentDetailsView(hidipno.Value)
 
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFun.RunScript(Me, "ShowError('Warning','Tax details could not be saved.');", False)
         End Try
 
     End Sub
