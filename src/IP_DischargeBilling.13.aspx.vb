@@ -171,7 +171,7 @@ Partial Class IP_DischargeBilling
                             GrsPk_AMT = FormatNumber(freeRmDay * Convert.ToDouble(RoomRentDT.Rows(j).Item("RDN_AMOUNT").ToString()), decimalcount, TriState.UseDefault, TriState.UseDefault, TriState.False)
                             DiscPK_AMT = freeRmDay * Convert.ToDouble(RoomRentDT.Rows(j).Item("RDN_AMOUNT").ToString()) * Convert.ToDouble(RoomRentDT.Rows(j).Item("RDN_DISCOUNTPER").ToString()) / 100
                             If chkIncludeTax.Checked = True Then
-                                Tottax = Tottax + Convert.ToDouble(RoomRentDT.Rows(j).Item("Tottax").ToString())
+                                Tottax = Convert.ToDouble(RoomRentDT.Rows(j).Item("Tottax").ToString())
                             End If
                             TotGrossRoomRent = TotGrossRoomRent + ((Convert.ToDouble(GrsPk_AMT) - DiscPK_AMT) + Tottax)
                         Next
