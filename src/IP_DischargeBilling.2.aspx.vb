@@ -143,7 +143,7 @@ Partial Class IP_DischargeBilling
                                 ' serial 7 sets both to "250.00".
                                 Dim strSettled() As String = hidAdvanceSettled.Value.Split(",")
                                 For x As Integer = 0 To strSettled.Length - 1
-                                    If strSettled(x).Contains(slno) Then
+                                    If strSettled(x).Split("/")(0) = slno Then
                                         Dim arSlno() As String = strSettled(x).Split("/")
                                         If arSlno.Length > 0 Then
                                             CType(rptAdvance.Items(k).FindControl("txtAdvSettled"), HtmlInputText).Value = arSlno(1)
@@ -1655,7 +1655,6 @@ Partial Class IP_DischargeBilling
                                 Else
                                     Ttlrow("creamnt") = Val((firstdt.Compute("sum(creditamt)", "rictype='" & retrictype & "'") & ""))
                                 End If
-                                creditAdvance = creditAdvance + System.Convert.ToDouble(totCategorytax)
                                 Ttlrow("creamnt") = Val((firstdt.Compute("sum(creditamt)", "rictype='" & retrictype & "'") & ""))
                                 Ttlrow("pkgamnt") = Val((firstdt.Compute("sum(pkgamnt)", "rictype='" & retrictype & "'") & ""))
                                 Ttlrow("PkgAdjAmt") = Val((firstdt.Compute("sum(PkgAdjAmt)", "rictype='" & retrictype & "'") & ""))
@@ -1888,9 +1887,10 @@ Partial Class IP_DischargeBilling
 
         Catch ex As Exception
             ' The error is logged with the method name and requested URL and not rethrown. The
-            ' page then keeps whatever was filled before the failure, and the overlay-hiding
-            ' script below the Try is not run.
+            ' page then keeps whatever was filled before the failure, so the user is warned and
+            ' the loading overlay is hidden here.
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFun.RunScript(Me, "ShowError('Warning','Unable to load the bill completely');adjheight();$('#divLoading').css('display', 'none');", False)
         End Try
     End Sub
 
