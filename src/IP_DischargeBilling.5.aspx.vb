@@ -759,9 +759,11 @@ Partial Class IP_DischargeBilling
 
 
         Catch ex As Exception
-            ' Errors are logged and swallowed, so the page keeps whatever was filled before the
-            ' failure.
+            ' Errors are logged, the buttons are disabled and a message is shown; the page keeps
+            ' whatever was filled before the failure.
             _genFun.AddToLogFile("Method : " + Reflection.MethodInfo.GetCurrentMethod.Name + " , Exception: " + ex.Message + " Exception Path : " + System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            DisableButton("D")
+            _genFun.RunScript(Me, "ShowError('Warning','Cannot load bill details.');", False)
         End Try
 
 
