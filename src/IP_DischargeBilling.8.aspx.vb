@@ -109,7 +109,11 @@ Partial Public Class IP_DischargeBilling
                     TotalRent = TotalRent + (Val(hfDays.Value) * Val(strRate))
                     Dim rent As Double = Val(hfDays.Value) * Val(strRate)
                     If hidFrom.Value = "DAC" And Val(hfDetIndex.Value) - 1 = i And Val(hfDetIndex.Value) > 0 Then
-                        discperc = Val(Discount) * 100 / rent
+                        If rent <> 0 Then
+                            discperc = Val(Discount) * 100 / rent
+                        Else
+                            discperc = 0
+                        End If
                     Else
                         Discount = ((rent * Val(discperc)) / 100)
                     End If
@@ -141,6 +145,7 @@ Partial Public Class IP_DischargeBilling
                 'Update Room rent details
                 If trow = 1 Then
                     updatestatus = objdisbil.UpdateRoomRentDetl(lstRoomrent, "R")
+                    If Not updatestatus Then _genFun.RunScript(Me, "ShowError('Warning','Unable to update room rent details.');", False)
                 End If
                 TaxSettingCalculation()
             End With
@@ -150,6 +155,7 @@ Partial Public Class IP_DischargeBilling
             _genFun.RunScript(Me, "$('#divPatientRoomRentDetl').addClass('RoomRentDetailShow');", True)
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFun.RunScript(Me, "ShowError('Warning','Unable to update room rent details.');", False)
         End Try
     End Sub
     Private Sub GetTotalRoomRent()
@@ -202,6 +208,7 @@ Partial Public Class IP_DischargeBilling
                                     'binding
                                     If CType(rptPtRoomSearch.Items(i).FindControl("lblDays"), TextBox).Text = "" Then
                                         CType(rptPtRoomSearch.Items(i).FindControl("lblDays"), TextBox).Text = ".00"
+                                        strDays = ".00"
                                     Else
                                         strDays = CType(rptPtRoomSearch.Items(i).FindControl("lblDays"), TextBox).Text
                                     End If
@@ -214,6 +221,7 @@ Partial Public Class IP_DischargeBilling
                                     grossamt = Convert.ToDouble(strDays) * Convert.ToDouble(rate)
                                     discountCalc = grossamt * Convert.ToDouble(discperc) / 100
                                     netamt = grossamt - discountCalc
+                                    TotnetAmt = TotnetAmt + netamt
                                     'BIND THE VALUES
                                     CType(rptcrdetails.Items(k).FindControl("tblGRAMNT"), HtmlInputText).Value = FormatNumber((grossamt), decimalcount, , , TriState.False)
                                     CType(rptcrdetails.Items(k).FindControl("tblDISc"), HtmlInputText).Value = FormatNumber((discountCalc), decimalcount, , , TriState.False)
