@@ -201,7 +201,7 @@ Partial Class IP_DischargeBilling
                             If ocpydate.TimeOfDay < dtrvdate.TimeOfDay Then
                                 Dim newDate = ocpydate.AddHours(enteredHR).TimeOfDay
                                 Dim outDate = dtrvdate.TimeOfDay
-                                If ocpydate.AddHours(enteredHR).TimeOfDay.Hours < dtrvdate.TimeOfDay.Hours Then
+                                If Math.Floor(ocpydate.TimeOfDay.TotalHours + Convert.ToDouble(enteredHR)) < dtrvdate.TimeOfDay.Hours Then
                                     qty = Convert.ToDecimal(qty) + 1
                                 End If
 
@@ -230,13 +230,13 @@ Partial Class IP_DischargeBilling
 
                     Dim days As Decimal = Math.Floor(DateDiff(DateInterval.Day, Convert.ToDateTime(ocpydate).Date, Convert.ToDateTime(dtrvdate).Date))
                     Dim totalHours As Double = Math.Floor(DateDiff(DateInterval.Day, System.Convert.ToDateTime(ocpydate), System.Convert.ToDateTime(dtrvdate)) * 24 * 60 * 60 / (60 * 60))
-                    Dim remdays As Double = (DateDiff(DateInterval.Day, System.Convert.ToDateTime(ocpydate), System.Convert.ToDateTime(dtrvdate)) * 24 * 60 * 60 / (60 * 60)) Mod (1)
+                    Dim remdays As Double = (System.Convert.ToDateTime(dtrvdate) - System.Convert.ToDateTime(ocpydate)).TotalHours Mod (24)
                     Dim days1 As Double = Math.Round(DateDiff(DateInterval.Day, System.Convert.ToDateTime(ocpydate), System.Convert.ToDateTime(dtrvdate)) * 24 * 60 * 60 / (60 * 60) / (24))
                     Dim rm_tyToCalc As String = IPBL.GetRoomTypeCalc(dt1.Rows(Count)("bd_code"))
                     totamt = 0.00
                     ' Room types flagged "Y" may add half a day (0.5) to qty.
                     If rm_tyToCalc = "Y" Then
-                        If TimeSpan.Parse(remdays).Hours <= 12 And TimeSpan.Parse(remdays).Minutes <> 0 Then
+                        If TimeSpan.FromHours(remdays).Hours <= 12 And TimeSpan.FromHours(remdays).Minutes <> 0 Then
                             Dim ishour As Double = 0.5
                             qty = System.Convert.ToDouble(qty) + ishour
                         End If
@@ -428,6 +428,8 @@ Partial Class IP_DischargeBilling
                 rptPtRoomSearch.DataBind()
 
             Else
+                rptPtRoomSearch.DataSource = dtroomrentdetails
+                rptPtRoomSearch.DataBind()
 
                 _genFun.RunScript(Me, "ShowError('Warning','No Room Rent details.');", False)
                 Me.txtPatientID.Focus()
@@ -455,9 +457,10 @@ Partial Class IP_DischargeBilling
             hfRtCode.Value = ""
 
         Catch ex As Exception
-            ' Errors are logged and swallowed, so the page keeps whatever was bound or set before
-            ' the failure.
+            ' Errors are logged and a warning is shown; the page keeps whatever was bound or set
+            ' before the failure.
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl(), ex, "", "")
+            _genFun.RunScript(Me, "ShowError('Warning','Room Rent details could not be calculated.');", False)
         End Try
     End Sub
 
