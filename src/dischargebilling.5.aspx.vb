@@ -883,6 +883,7 @@ Partial Public Class IP_DischargeBilling
                                 str = (Convert.ToDecimal(rv("netamnt")))
                                 Totgross = Totgross + str
                             Else
+                                str = 0
                                 Totptpay = copayamount
                                 rv("ptpay") = copayamount + Convert.ToDouble(rv("ptpayTax"))
                             End If
@@ -1253,7 +1254,7 @@ Partial Public Class IP_DischargeBilling
                 Dim Totinstax As Decimal = 0
 
                 For m As Integer = 0 To firstdt.Rows.Count - 1
-                    If (firstdt.Rows(m).Item("CategoryCode").ToString()) = (dtGroup1.Rows(l).Item("CategoryCode").ToString()) Then
+                    If (firstdt.Rows(m).Item("CategoryCode").ToString()) = (dtGroup1.Rows(l).Item("CategoryCode").ToString()) AndAlso (firstdt.Rows(m).Item("Pkcode").ToString()) = (dtGroup1.Rows(l).Item("Pkcode").ToString()) Then
 
                         Totalnet = Totalnet + Convert.ToDecimal(firstdt.Rows(m).Item("Grossamnt").ToString())
                         NonCoveredAmt = NonCoveredAmt + Convert.ToDecimal(firstdt.Rows(m).Item("discount").ToString())
