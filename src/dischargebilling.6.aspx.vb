@@ -169,6 +169,7 @@ Partial Class IP_DischargeBilling
             Return True
 
         Catch ex As Exception
+            _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & Current.Request.RawUrl, ex, "", "")
             Return False
         End Try
     End Function
