@@ -239,7 +239,6 @@ Partial Class IP_DischargeBilling
                         Else
                             CType(rptAdvance.Items(rcnt).FindControl("txtAdvSettled"), HtmlInputText).Value = FormatNumber(0, DecimalCount)
                             CType(rptAdvance.Items(rcnt).FindControl("hidAdvSettled"), HtmlInputHidden).Value = FormatNumber(0, DecimalCount, , , TriState.False)
-                            TotalHold = 0
                         End If
                     Next rcnt
                 End With
@@ -295,14 +294,14 @@ Partial Class IP_DischargeBilling
                                 If hidAdvanceSettled.Value <> "" Then
                                     ' hidAdvanceSettled holds comma-separated "serial/amount"
                                     ' pairs. The row takes the amount after the slash from the
-                                    ' pair whose text contains its serial.
+                                    ' pair whose serial matches its own.
                                     splitdata = CType(hidAdvanceSettled.Value, String).Split(",")
                                     For cnt = 0 To splitdata.Length() - 1
-                                        If (splitdata(cnt).Contains(sir)) Then
+                                        If (splitdata(cnt).Split("/")(0) = sir) Then
                                             splitvalue = splitdata(cnt).Split("/")
                                             If splitvalue.Length() > 0 Then
                                                 CType(rptAdvance.Items(lp).FindControl("txtAdvSettled"), HtmlInputText).Value = splitvalue(1)         'INCREMENTING ROW WISE ADJSTED AMOUNT
-                                                CType(rptAdvance.Items(lp).FindControl("hidArnSettled"), HtmlInputHidden).Value = splitvalue(1)
+                                                CType(rptAdvance.Items(lp).FindControl("hidAdvSettled"), HtmlInputHidden).Value = splitvalue(1)
                                             End If
                                         End If
                                     Next
