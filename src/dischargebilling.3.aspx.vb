@@ -660,7 +660,7 @@ Partial Class IP_DischargeBilling
                     Dim ptpaytotal As Decimal = 0.0
                     Dim copaytotal2 As Decimal = 0.0
                     For i = 0 To firstdt.Rows.Count - 1
-                        If firstdt.Rows(i)("CategoryCode").ToString = categorytype.Rows(D)("CategoryCode").ToString Then
+                        If firstdt.Rows(i)("CategoryCode").ToString = categorytype.Rows(D)("CategoryCode").ToString AndAlso firstdt.Rows(i)("Pkcode").ToString = categorytype.Rows(D)("Pkcode").ToString Then
 
                             grossAPT = grossAPT + Val(firstdt.Rows(i)("Grossamnt").ToString())
                             DICEV = DICEV + Val(firstdt.Rows(i)("discount").ToString())
