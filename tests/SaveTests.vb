@@ -10,10 +10,10 @@ Public Class SaveTests
         Reset()
     End Sub
 
-    ' Takes the saved bills off the seeded admissions and undoes the discount the update test gives.
+    ' Takes the saved bills off the seeded admissions and undoes the discount and the package that tests give.
     Private Shared Sub Reset()
         Db.RemoveBills()
-        Db.Scalar("UPDATE roomrentdetl SET rdn_discountper = 0 WHERE rm_slno = 1")
+        Db.Scalar("UPDATE roomrentdetl SET rdn_discountper = 0 WHERE rm_slno = 1; DELETE FROM ippackage")
     End Sub
 
     <Fact>
@@ -69,6 +69,22 @@ Public Class SaveTests
         Assert.Equal(dmno & " 8700.00 500.00 400.00", Db.Scalar("SELECT dm_no || ' ' || dmn_netamt || ' ' || dmn_discount || ' ' || " &
                                                                 "(SELECT drn_discount FROM dischargeroom) FROM dischargebill"))
         Assert.Equal(7L, Db.Scalar("SELECT COUNT(*) FROM dischargebilldetl"))
+    End Sub
+
+    <Fact>
+    Public Sub PackageOverTwoCategoriesIsBilledOnceOnEachLine()
+        Db.Scalar("INSERT INTO ippackage VALUES ('IP0001', 'PK01', 'KNEE PACKAGE', 'OPER', 3000, 3000, 'N'), ('IP0001', 'PK01', 'KNEE PACKAGE', 'THEA', 2000, 2000, 'N')")
+        Dim client As New PageClient()
+        ' Saved past the package-limit prompt with the reason the form carries, then opened and saved again as an update.
+        Dim reason As New Dictionary(Of String, String) From {{"__EVENTTARGET", "BtnTempsave"}, {"hidPackReason", "Agreed"}}
+        client.PostBack(client.LoadPatient("ADMIN", "PT0001"), reason)
+        Dim lines As String = "SELECT string_agg(pc_code || ' ' || dsn_packageamt, ', ' ORDER BY pc_code) || ' | ' || MAX(b.dmn_packageamt) FROM dischargebilldetl d JOIN dischargebill b ON b.dmc_slno = d.dmc_slno WHERE d.pk_code = 'PK01'"
+        Assert.Equal("OPER 3000.00, THEA 2000.00 | 5000.00", Db.Scalar(lines))
+        Dim opened As String = client.PostBack(client.SignIn("ADMIN"), New Dictionary(Of String, String) From {
+            {"__EVENTTARGET", "txtptIDserver"}, {"txtPatientID", "PT0001"}, {"hidmode", "E"}, {"hddmcslnoforprint", Db.Scalar("SELECT dmc_slno FROM dischargebill")},
+            {"hidsrchbmno", Db.Scalar("SELECT dm_no FROM dischargebill")}, {"hidAdmit", "01/03/2024 10:00:00 AM"}, {"hidDischarge", "05/03/2024 09:00:00 AM"}})
+        client.PostBack(opened, reason)
+        Assert.Equal("OPER 3000.00, THEA 2000.00 | 5000.00", Db.Scalar(lines))
     End Sub
 
 End Class
