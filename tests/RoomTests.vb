@@ -11,11 +11,12 @@ Public Class RoomTests
         Db.Scalar("DELETE FROM tracelock")
     End Sub
 
-    ' Puts back the seeded private-room rent and services that the tests change.
+    ' Puts back the seeded private-room rent, services and general-ward stay that the tests change.
     Public Sub Dispose() Implements IDisposable.Dispose
         Db.Scalar("UPDATE roomrentdetl SET rdn_amount = 3000, rdn_discountper = 10, rdc_scheme = 'Y' WHERE rm_slno = 3 AND pc_code = 'RENT'; " &
             "UPDATE ipcharge SET chn_rate = 500, chn_gross = 2000, chn_copay = 200, chn_ptpay = 200, chn_noninsured = 0 WHERE ip_no = 'IP0002' AND pc_code = 'PHYS'; " &
-            "UPDATE ipcharge SET chn_rate = 800, chn_gross = 800, chn_copay = 0, chn_ptpay = 800, chn_noninsured = 800 WHERE ip_no = 'IP0002' AND pc_code = 'SPNU'")
+            "UPDATE ipcharge SET chn_rate = 800, chn_gross = 800, chn_copay = 0, chn_ptpay = 800, chn_noninsured = 800 WHERE ip_no = 'IP0002' AND pc_code = 'SPNU'; " &
+            "UPDATE roommove SET rmd_occupdate = '2024-03-01 10:00', rmd_relesedate = '2024-03-05 09:00' WHERE rm_slno = 1")
     End Sub
 
     ' Posts the form back for the target control with the given fields and then the name/value pairs over it.
@@ -124,6 +125,13 @@ Public Class RoomTests
         Assert.Contains(" disabled=""disabled""", PageClient.Tag(html, "cmbtype"))
         html = Post(html, "txtptIDserver", Nothing, "txtPatientID", "PT0001")
         Assert.DoesNotContain(" disabled", PageClient.Tag(html, "cmbtype"))
+    End Sub
+
+    <Fact>
+    Public Sub ReleaseWithinTheGraceHoursOfALateOccupancyAddsNoDay()
+        ' In at 22:30, out four days later at 23:00: within the two grace hours, so four days, not five.
+        Db.Scalar("UPDATE roommove SET rmd_occupdate = '2024-03-01 22:30', rmd_relesedate = '2024-03-05 23:00' WHERE rm_slno = 1")
+        Assert.Equal({"4"}, PageClient.Column(Client.LoadPatient("ADMIN", "PT0001"), "rptPtRoomSearch", "lblDays"))
     End Sub
 
 End Class
