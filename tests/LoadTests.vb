@@ -23,7 +23,8 @@ Public Class LoadTests
 
     <Fact>
     Public Sub InsuredPatientSplitsCoPaymentFromCredit()
-        Dim html As String = New PageClient().LoadPatient("ADMIN", "IP0002")
+        Dim client As New PageClient()
+        Dim html As String = client.LoadPatient("ADMIN", "IP0002")
         Assert.Equal("PT0002", PageClient.Value(html, "txtPatientID"))
         Assert.Contains(">National Health Assurance<", html)
         ' Covered lines: the patient pays the 10 % co-payment; special nursing is not covered.
@@ -33,6 +34,9 @@ Public Class LoadTests
         Assert.Equal("61380", PageClient.Value(html, "txtcramnt"))
         Assert.Equal("4720.00", PageClient.Value(html, "txtptpay"))
         Assert.Contains("Credit Limit is INR 100000.00 Remaining 38620.00", html)
+        ' Loaded again with category totals shown: the credit counted against the limit stays the same.
+        html = client.PostBack(html, New Dictionary(Of String, String) From {{"__EVENTTARGET", "txtptIDserver"}, {"chkCategoryTotal", "on"}})
+        Assert.Contains("Remaining 38620.00", html)
     End Sub
 
     <Fact>
