@@ -1536,8 +1536,8 @@ Partial Class IP_DischargeBilling
                             catname = ""
                             catcode = ""
                             retrictype = ""
-                            Dim totCategorytax As Decimal
-                            totCategorytax = 0
+                            Dim totCategoryCredit As Decimal
+                            totCategoryCredit = 0
                             GrossTotal = 0
                             DiscountTotal = 0
                             NetTotal = 0
@@ -1577,11 +1577,11 @@ Partial Class IP_DischargeBilling
                                     PkgAdjAmt = PkgAdjAmt + firstdt.Rows(i)("PkgAdjAmt").ToString()
                                     Retamnttotal = Retamnttotal + firstdt.Rows(i)("retamnt").ToString()
                                     catname = firstdt.Rows(i)("Category").ToString()
-                                    ' Despite its name, totCategorytax sums each row's creditamt,
-                                    ' which is the credit share including credit-side tax. It
-                                    ' feeds the category's credit column and the credit totals
-                                    ' used for the limit check.
-                                    totCategorytax = totCategorytax + CType(IIf(IsDBNull(firstdt.Rows(i)("creditamt")), "0", firstdt.Rows(i)("creditamt")), Decimal)
+                                    ' totCategoryCredit sums each row's creditamt, which is the
+                                    ' credit share including credit-side tax. It feeds the
+                                    ' category's credit column and the credit totals used for the
+                                    ' limit check.
+                                    totCategoryCredit = totCategoryCredit + CType(IIf(IsDBNull(firstdt.Rows(i)("creditamt")), "0", firstdt.Rows(i)("creditamt")), Decimal)
                                     ' CopayAmt runs across all categories for the bill total,
                                     ' while CopayAmount restarts for each category.
                                     If firstdt.Rows(i)("RIN_COPAYMENT") <> "" Then
@@ -1610,7 +1610,7 @@ Partial Class IP_DischargeBilling
                             ' credit total before the limit check below.
                             Dim status As String = objdisbil.GetExcludedCategoryStatus(hidinslno.Value, catcode)
                             If status = "Y" Then
-                                InscessionSrvCharge = InscessionSrvCharge + System.Convert.ToDouble(totCategorytax)
+                                InscessionSrvCharge = InscessionSrvCharge + System.Convert.ToDouble(totCategoryCredit)
                             End If
                             If tempric <> retrictype Then
                                 Dim Ttlrow As DataRow = newfirstdt.NewRow()
@@ -1695,10 +1695,10 @@ Partial Class IP_DischargeBilling
                             If cmbtype.SelectedValue = "C" Then
                                 dr1("creamnt") = 0
                             Else
-                                dr1("creamnt") = totCategorytax
+                                dr1("creamnt") = totCategoryCredit
                             End If
-                            creditAdvance = creditAdvance + System.Convert.ToDouble(totCategorytax)
-                            dr1("creamnt") = totCategorytax
+                            creditAdvance = creditAdvance + System.Convert.ToDouble(totCategoryCredit)
+                            dr1("creamnt") = totCategoryCredit
                             dr1("pkgamnt") = PkgAmt
                             dr1("PkgAdjAmt") = PkgAdjAmt
                             dr1("Instax") = Instax

@@ -45,7 +45,7 @@ Partial Class IP_DischargeBilling
             Dim tax As Decimal = 0.00
             Dim netamount As Decimal = 0.00
             Dim grossamount As Decimal = 0.00
-            Dim copay As Decimal = 0.00
+            Dim totaldiscount As Decimal = 0.00
 
             Dim taxamt As Double = 0
             Dim discountamt As Decimal
@@ -62,7 +62,7 @@ Partial Class IP_DischargeBilling
             rptPtRoomSearch.Visible = True
             Dim totamt As Decimal = 0
             Dim totalitemamt As Decimal
-            Dim totalitemtax As Double = 0
+            Dim totalitemdiscount As Double = 0
 
             Dim queryDate As Date
             Dim taxcalcwithdisc As Boolean = False
@@ -145,7 +145,7 @@ Partial Class IP_DischargeBilling
                     totamt = 0
                     discountamt = 0
                     totalitemamt = 0
-                    totalitemtax = 0
+                    totalitemdiscount = 0
                     dr = dtroomrentdetails.NewRow
 
                     dr("Slno") = Count + 1
@@ -396,9 +396,9 @@ Partial Class IP_DischargeBilling
 
                             tottaxitem = tottaxitem + iteamttax
                             taxamt = taxamt + iteamttax
-                            ' totalitemtax collects the item discounts, not tax. It feeds the
-                            ' Discount column and, through copay, the footer total discount.
-                            totalitemtax = totalitemtax + discamt
+                            ' totalitemdiscount feeds the Discount column and, through
+                            ' totaldiscount, the footer total discount.
+                            totalitemdiscount = totalitemdiscount + discamt
 
                         Next
                     End If
@@ -407,7 +407,7 @@ Partial Class IP_DischargeBilling
                     dr("TotalTax") = FormatNumber(taxamt, decimalcount)
                     taxamt = 0
 
-                    dr("Discount") = FormatNumber(totalitemtax, decimalcount)
+                    dr("Discount") = FormatNumber(totalitemdiscount, decimalcount)
 
 
                     ' The sum of each row's Total becomes the stored gross room rent.
@@ -415,7 +415,7 @@ Partial Class IP_DischargeBilling
                     discount = discount + discountamt
                     netamount = Convert.ToDouble(netamount) + Convert.ToDouble(dr("TotalNet"))
                     tax = Convert.ToDouble(tax) + Convert.ToDouble(dr("TotalTax"))
-                    copay = Convert.ToDouble(copay) + Convert.ToDouble(dr("Discount"))
+                    totaldiscount = Convert.ToDouble(totaldiscount) + Convert.ToDouble(dr("Discount"))
                     dtroomrentdetails.Rows.Add(dr)
 
                 Next
@@ -440,7 +440,7 @@ Partial Class IP_DischargeBilling
             CType(rptPtRoomSearch.Controls(rptPtRoomSearch.Controls.Count - 1).Controls(0).FindControl("lblnetItem"), System.Web.UI.WebControls.Label).Text = FormatNumber(netamount, decimalcount)
 
             ' The footer is taken as the repeater's last control, and its labels are found by ID.
-            CType(rptPtRoomSearch.Controls(rptPtRoomSearch.Controls.Count - 1).Controls(0).FindControl("lblTotDiscount"), System.Web.UI.WebControls.Label).Text = FormatNumber(copay, decimalcount)
+            CType(rptPtRoomSearch.Controls(rptPtRoomSearch.Controls.Count - 1).Controls(0).FindControl("lblTotDiscount"), System.Web.UI.WebControls.Label).Text = FormatNumber(totaldiscount, decimalcount)
             CType(rptPtRoomSearch.Controls(rptPtRoomSearch.Controls.Count - 1).Controls(0).FindControl("lblTottax"), System.Web.UI.WebControls.Label).Text = FormatNumber(tax, decimalcount)
 
 
