@@ -75,7 +75,7 @@ Public Class SaveTests
     Public Sub PackageOverTwoCategoriesIsBilledOnceOnEachLine()
         Db.Scalar("INSERT INTO ippackage VALUES ('IP0001', 'PK01', 'KNEE PACKAGE', 'OPER', 3000, 3000, 'N'), ('IP0001', 'PK01', 'KNEE PACKAGE', 'THEA', 2000, 2000, 'N')")
         Dim client As New PageClient()
-        ' Saved past the package-limit prompt with the reason the form carries, then opened and saved again as an update.
+        ' Saved past the package-limit prompt with a reason in hidPackReason, then opened and saved again as an update.
         Dim reason As New Dictionary(Of String, String) From {{"__EVENTTARGET", "BtnTempsave"}, {"hidPackReason", "Agreed"}}
         client.PostBack(client.LoadPatient("ADMIN", "PT0001"), reason)
         Dim lines As String = "SELECT string_agg(pc_code || ' ' || dsn_packageamt, ', ' ORDER BY pc_code) || ' | ' || MAX(b.dmn_packageamt) FROM dischargebilldetl d JOIN dischargebill b ON b.dmc_slno = d.dmc_slno WHERE d.pk_code = 'PK01'"
