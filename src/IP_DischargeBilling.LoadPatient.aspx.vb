@@ -143,7 +143,7 @@ Partial Class IP_DischargeBilling
                                 ' serial 7 sets both to "250.00".
                                 Dim strSettled() As String = hidAdvanceSettled.Value.Split(",")
                                 For x As Integer = 0 To strSettled.Length - 1
-                                    If strSettled(x).Contains(slno) Then
+                                    If strSettled(x).Split("/")(0) = slno Then
                                         Dim arSlno() As String = strSettled(x).Split("/")
                                         If arSlno.Length > 0 Then
                                             CType(rptAdvance.Items(k).FindControl("txtAdvSettled"), HtmlInputText).Value = arSlno(1)
@@ -1536,8 +1536,8 @@ Partial Class IP_DischargeBilling
                             catname = ""
                             catcode = ""
                             retrictype = ""
-                            Dim totCategorytax As Decimal
-                            totCategorytax = 0
+                            Dim totCategoryCredit As Decimal
+                            totCategoryCredit = 0
                             GrossTotal = 0
                             DiscountTotal = 0
                             NetTotal = 0
@@ -1577,11 +1577,11 @@ Partial Class IP_DischargeBilling
                                     PkgAdjAmt = PkgAdjAmt + firstdt.Rows(i)("PkgAdjAmt").ToString()
                                     Retamnttotal = Retamnttotal + firstdt.Rows(i)("retamnt").ToString()
                                     catname = firstdt.Rows(i)("Category").ToString()
-                                    ' Despite its name, totCategorytax sums each row's creditamt,
-                                    ' which is the credit share including credit-side tax. It
-                                    ' feeds the category's credit column and the credit totals
-                                    ' used for the limit check.
-                                    totCategorytax = totCategorytax + CType(IIf(IsDBNull(firstdt.Rows(i)("creditamt")), "0", firstdt.Rows(i)("creditamt")), Decimal)
+                                    ' totCategoryCredit sums each row's creditamt, which is the
+                                    ' credit share including credit-side tax. It feeds the
+                                    ' category's credit column and the credit totals used for the
+                                    ' limit check.
+                                    totCategoryCredit = totCategoryCredit + CType(IIf(IsDBNull(firstdt.Rows(i)("creditamt")), "0", firstdt.Rows(i)("creditamt")), Decimal)
                                     ' CopayAmt runs across all categories for the bill total,
                                     ' while CopayAmount restarts for each category.
                                     If firstdt.Rows(i)("RIN_COPAYMENT") <> "" Then
@@ -1610,7 +1610,7 @@ Partial Class IP_DischargeBilling
                             ' credit total before the limit check below.
                             Dim status As String = objdisbil.GetExcludedCategoryStatus(hidinslno.Value, catcode)
                             If status = "Y" Then
-                                InscessionSrvCharge = InscessionSrvCharge + System.Convert.ToDouble(totCategorytax)
+                                InscessionSrvCharge = InscessionSrvCharge + System.Convert.ToDouble(totCategoryCredit)
                             End If
                             If tempric <> retrictype Then
                                 Dim Ttlrow As DataRow = newfirstdt.NewRow()
@@ -1655,7 +1655,6 @@ Partial Class IP_DischargeBilling
                                 Else
                                     Ttlrow("creamnt") = Val((firstdt.Compute("sum(creditamt)", "rictype='" & retrictype & "'") & ""))
                                 End If
-                                creditAdvance = creditAdvance + System.Convert.ToDouble(totCategorytax)
                                 Ttlrow("creamnt") = Val((firstdt.Compute("sum(creditamt)", "rictype='" & retrictype & "'") & ""))
                                 Ttlrow("pkgamnt") = Val((firstdt.Compute("sum(pkgamnt)", "rictype='" & retrictype & "'") & ""))
                                 Ttlrow("PkgAdjAmt") = Val((firstdt.Compute("sum(PkgAdjAmt)", "rictype='" & retrictype & "'") & ""))
@@ -1696,10 +1695,10 @@ Partial Class IP_DischargeBilling
                             If cmbtype.SelectedValue = "C" Then
                                 dr1("creamnt") = 0
                             Else
-                                dr1("creamnt") = totCategorytax
+                                dr1("creamnt") = totCategoryCredit
                             End If
-                            creditAdvance = creditAdvance + System.Convert.ToDouble(totCategorytax)
-                            dr1("creamnt") = totCategorytax
+                            creditAdvance = creditAdvance + System.Convert.ToDouble(totCategoryCredit)
+                            dr1("creamnt") = totCategoryCredit
                             dr1("pkgamnt") = PkgAmt
                             dr1("PkgAdjAmt") = PkgAdjAmt
                             dr1("Instax") = Instax
@@ -1888,9 +1887,10 @@ Partial Class IP_DischargeBilling
 
         Catch ex As Exception
             ' The error is logged with the method name and requested URL and not rethrown. The
-            ' page then keeps whatever was filled before the failure, and the overlay-hiding
-            ' script below the Try is not run.
+            ' page then keeps whatever was filled before the failure, so the user is warned and
+            ' the loading overlay is hidden here.
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFun.RunScript(Me, "ShowError('Warning','Unable to load the bill completely');adjheight();$('#divLoading').css('display', 'none');", False)
         End Try
     End Sub
 

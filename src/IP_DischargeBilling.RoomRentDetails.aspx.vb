@@ -45,7 +45,7 @@ Partial Class IP_DischargeBilling
             Dim tax As Decimal = 0.00
             Dim netamount As Decimal = 0.00
             Dim grossamount As Decimal = 0.00
-            Dim copay As Decimal = 0.00
+            Dim totaldiscount As Decimal = 0.00
 
             Dim taxamt As Double = 0
             Dim discountamt As Decimal
@@ -62,7 +62,7 @@ Partial Class IP_DischargeBilling
             rptPtRoomSearch.Visible = True
             Dim totamt As Decimal = 0
             Dim totalitemamt As Decimal
-            Dim totalitemtax As Double = 0
+            Dim totalitemdiscount As Double = 0
 
             Dim queryDate As Date
             Dim taxcalcwithdisc As Boolean = False
@@ -145,7 +145,7 @@ Partial Class IP_DischargeBilling
                     totamt = 0
                     discountamt = 0
                     totalitemamt = 0
-                    totalitemtax = 0
+                    totalitemdiscount = 0
                     dr = dtroomrentdetails.NewRow
 
                     dr("Slno") = Count + 1
@@ -201,7 +201,7 @@ Partial Class IP_DischargeBilling
                             If ocpydate.TimeOfDay < dtrvdate.TimeOfDay Then
                                 Dim newDate = ocpydate.AddHours(enteredHR).TimeOfDay
                                 Dim outDate = dtrvdate.TimeOfDay
-                                If ocpydate.AddHours(enteredHR).TimeOfDay.Hours < dtrvdate.TimeOfDay.Hours Then
+                                If Math.Floor(ocpydate.TimeOfDay.TotalHours + Convert.ToDouble(enteredHR)) < dtrvdate.TimeOfDay.Hours Then
                                     qty = Convert.ToDecimal(qty) + 1
                                 End If
 
@@ -230,13 +230,13 @@ Partial Class IP_DischargeBilling
 
                     Dim days As Decimal = Math.Floor(DateDiff(DateInterval.Day, Convert.ToDateTime(ocpydate).Date, Convert.ToDateTime(dtrvdate).Date))
                     Dim totalHours As Double = Math.Floor(DateDiff(DateInterval.Day, System.Convert.ToDateTime(ocpydate), System.Convert.ToDateTime(dtrvdate)) * 24 * 60 * 60 / (60 * 60))
-                    Dim remdays As Double = (DateDiff(DateInterval.Day, System.Convert.ToDateTime(ocpydate), System.Convert.ToDateTime(dtrvdate)) * 24 * 60 * 60 / (60 * 60)) Mod (1)
+                    Dim remdays As Double = (System.Convert.ToDateTime(dtrvdate) - System.Convert.ToDateTime(ocpydate)).TotalHours Mod (24)
                     Dim days1 As Double = Math.Round(DateDiff(DateInterval.Day, System.Convert.ToDateTime(ocpydate), System.Convert.ToDateTime(dtrvdate)) * 24 * 60 * 60 / (60 * 60) / (24))
                     Dim rm_tyToCalc As String = IPBL.GetRoomTypeCalc(dt1.Rows(Count)("bd_code"))
                     totamt = 0.00
                     ' Room types flagged "Y" may add half a day (0.5) to qty.
                     If rm_tyToCalc = "Y" Then
-                        If TimeSpan.Parse(remdays).Hours <= 12 And TimeSpan.Parse(remdays).Minutes <> 0 Then
+                        If TimeSpan.FromHours(remdays).Hours <= 12 And TimeSpan.FromHours(remdays).Minutes <> 0 Then
                             Dim ishour As Double = 0.5
                             qty = System.Convert.ToDouble(qty) + ishour
                         End If
@@ -396,9 +396,9 @@ Partial Class IP_DischargeBilling
 
                             tottaxitem = tottaxitem + iteamttax
                             taxamt = taxamt + iteamttax
-                            ' totalitemtax collects the item discounts, not tax. It feeds the
-                            ' Discount column and, through copay, the footer total discount.
-                            totalitemtax = totalitemtax + discamt
+                            ' totalitemdiscount feeds the Discount column and, through
+                            ' totaldiscount, the footer total discount.
+                            totalitemdiscount = totalitemdiscount + discamt
 
                         Next
                     End If
@@ -407,7 +407,7 @@ Partial Class IP_DischargeBilling
                     dr("TotalTax") = FormatNumber(taxamt, decimalcount)
                     taxamt = 0
 
-                    dr("Discount") = FormatNumber(totalitemtax, decimalcount)
+                    dr("Discount") = FormatNumber(totalitemdiscount, decimalcount)
 
 
                     ' The sum of each row's Total becomes the stored gross room rent.
@@ -415,7 +415,7 @@ Partial Class IP_DischargeBilling
                     discount = discount + discountamt
                     netamount = Convert.ToDouble(netamount) + Convert.ToDouble(dr("TotalNet"))
                     tax = Convert.ToDouble(tax) + Convert.ToDouble(dr("TotalTax"))
-                    copay = Convert.ToDouble(copay) + Convert.ToDouble(dr("Discount"))
+                    totaldiscount = Convert.ToDouble(totaldiscount) + Convert.ToDouble(dr("Discount"))
                     dtroomrentdetails.Rows.Add(dr)
 
                 Next
@@ -428,6 +428,8 @@ Partial Class IP_DischargeBilling
                 rptPtRoomSearch.DataBind()
 
             Else
+                rptPtRoomSearch.DataSource = dtroomrentdetails
+                rptPtRoomSearch.DataBind()
 
                 _genFun.RunScript(Me, "ShowError('Warning','No Room Rent details.');", False)
                 Me.txtPatientID.Focus()
@@ -438,7 +440,7 @@ Partial Class IP_DischargeBilling
             CType(rptPtRoomSearch.Controls(rptPtRoomSearch.Controls.Count - 1).Controls(0).FindControl("lblnetItem"), System.Web.UI.WebControls.Label).Text = FormatNumber(netamount, decimalcount)
 
             ' The footer is taken as the repeater's last control, and its labels are found by ID.
-            CType(rptPtRoomSearch.Controls(rptPtRoomSearch.Controls.Count - 1).Controls(0).FindControl("lblTotDiscount"), System.Web.UI.WebControls.Label).Text = FormatNumber(copay, decimalcount)
+            CType(rptPtRoomSearch.Controls(rptPtRoomSearch.Controls.Count - 1).Controls(0).FindControl("lblTotDiscount"), System.Web.UI.WebControls.Label).Text = FormatNumber(totaldiscount, decimalcount)
             CType(rptPtRoomSearch.Controls(rptPtRoomSearch.Controls.Count - 1).Controls(0).FindControl("lblTottax"), System.Web.UI.WebControls.Label).Text = FormatNumber(tax, decimalcount)
 
 
@@ -455,9 +457,10 @@ Partial Class IP_DischargeBilling
             hfRtCode.Value = ""
 
         Catch ex As Exception
-            ' Errors are logged and swallowed, so the page keeps whatever was bound or set before
-            ' the failure.
+            ' Errors are logged and a warning is shown; the page keeps whatever was bound or set
+            ' before the failure.
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl(), ex, "", "")
+            _genFun.RunScript(Me, "ShowError('Warning','Room Rent details could not be calculated.');", False)
         End Try
     End Sub
 

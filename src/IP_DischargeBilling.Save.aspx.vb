@@ -660,7 +660,7 @@ Partial Class IP_DischargeBilling
                     Dim ptpaytotal As Decimal = 0.0
                     Dim copaytotal2 As Decimal = 0.0
                     For i = 0 To firstdt.Rows.Count - 1
-                        If firstdt.Rows(i)("CategoryCode").ToString = categorytype.Rows(D)("CategoryCode").ToString Then
+                        If firstdt.Rows(i)("CategoryCode").ToString = categorytype.Rows(D)("CategoryCode").ToString AndAlso firstdt.Rows(i)("Pkcode").ToString = categorytype.Rows(D)("Pkcode").ToString Then
 
                             grossAPT = grossAPT + Val(firstdt.Rows(i)("Grossamnt").ToString())
                             DICEV = DICEV + Val(firstdt.Rows(i)("discount").ToString())
@@ -724,8 +724,8 @@ Partial Class IP_DischargeBilling
                                 disAmntsp = disAmntsp + Val(firstdt.Rows(i)("discount").ToString())
                                 NINTAX = NINTAX + Val(firstdt.Rows(i)("Noninscess").ToString())
                                 INCESS = INCESS + Val(firstdt.Rows(i)("Inscess").ToString())
-                                DISTOT = (DISTOT - NINTAX) + Val(firstdt.Rows(i)("ptpayTax").ToString())
-                                DISTOT2 = (DISTOT2 - INCESS) + Val(firstdt.Rows(i)("creditamtTax").ToString())
+                                DISTOT = (DISTOT - Val(firstdt.Rows(i)("Noninscess").ToString())) + Val(firstdt.Rows(i)("ptpayTax").ToString())
+                                DISTOT2 = (DISTOT2 - Val(firstdt.Rows(i)("Inscess").ToString())) + Val(firstdt.Rows(i)("creditamtTax").ToString())
                                 DISCOUNT = DISCOUNT + Val(firstdt.Rows(i)("discount").ToString())
                                 Split1ch = Split1ch + Val(firstdt.Rows(i)("Split1ch").ToString())
                                 Split2ch = Split2ch + Val(firstdt.Rows(i)("Split2ch").ToString())
