@@ -19,9 +19,7 @@ Public Class CancelTests
     ' Saves PT0001's bill as ADMIN, then opens it in the user's page as the search does.
     Private Shared Function OpenSavedBill(ByVal client As PageClient, ByVal user As String) As String
         client.Click(client.LoadPatient("ADMIN", "PT0001"), "BtnTempsave")
-        Return client.PostBack(client.SignIn(user), New Dictionary(Of String, String) From {
-            {"__EVENTTARGET", "txtptIDserver"}, {"txtPatientID", "PT0001"}, {"hidmode", "E"}, {"hddmcslnoforprint", Db.Scalar("SELECT dmc_slno FROM dischargebill")},
-            {"hidsrchbmno", Db.Scalar("SELECT dm_no FROM dischargebill")}, {"hidAdmit", "01/03/2024 10:00:00 AM"}, {"hidDischarge", "05/03/2024 09:00:00 AM"}})
+        Return client.ReopenSavedBill(user)
     End Function
 
     <Fact>

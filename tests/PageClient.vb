@@ -73,6 +73,13 @@ Public Class PageClient
         Return PostBack(html, New Dictionary(Of String, String) From {{"__EVENTTARGET", "txtptIDserver"}, {"__EVENTARGUMENT", ""}, {"txtPatientID", number}})
     End Function
 
+    ' Opens the one saved bill (PT0001's) in the user's page in edit mode, with the fields the search sets.
+    Public Function ReopenSavedBill(ByVal user As String) As String
+        Return PostBack(SignIn(user), New Dictionary(Of String, String) From {
+            {"__EVENTTARGET", "txtptIDserver"}, {"txtPatientID", "PT0001"}, {"hidmode", "E"}, {"hddmcslnoforprint", Db.Scalar("SELECT dmc_slno FROM dischargebill")},
+            {"hidsrchbmno", Db.Scalar("SELECT dm_no FROM dischargebill")}, {"hidAdmit", "01/03/2024 10:00:00 AM"}, {"hidDischarge", "05/03/2024 09:00:00 AM"}})
+    End Function
+
     ' The value attribute of the element whose id is given.
     Public Shared Function Value(ByVal html As String, ByVal id As String) As String
         Return WebUtility.HtmlDecode(Attr(Tag(html, id), "value"))

@@ -80,10 +80,7 @@ Public Class SaveTests
         client.PostBack(client.LoadPatient("ADMIN", "PT0001"), reason)
         Dim lines As String = "SELECT string_agg(pc_code || ' ' || dsn_packageamt, ', ' ORDER BY pc_code) || ' | ' || MAX(b.dmn_packageamt) FROM dischargebilldetl d JOIN dischargebill b ON b.dmc_slno = d.dmc_slno WHERE d.pk_code = 'PK01'"
         Assert.Equal("OPER 3000.00, THEA 2000.00 | 5000.00", Db.Scalar(lines))
-        Dim opened As String = client.PostBack(client.SignIn("ADMIN"), New Dictionary(Of String, String) From {
-            {"__EVENTTARGET", "txtptIDserver"}, {"txtPatientID", "PT0001"}, {"hidmode", "E"}, {"hddmcslnoforprint", Db.Scalar("SELECT dmc_slno FROM dischargebill")},
-            {"hidsrchbmno", Db.Scalar("SELECT dm_no FROM dischargebill")}, {"hidAdmit", "01/03/2024 10:00:00 AM"}, {"hidDischarge", "05/03/2024 09:00:00 AM"}})
-        client.PostBack(opened, reason)
+        client.PostBack(client.ReopenSavedBill("ADMIN"), reason)
         Assert.Equal("OPER 3000.00, THEA 2000.00 | 5000.00", Db.Scalar(lines))
     End Sub
 
